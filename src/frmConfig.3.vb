@@ -89,7 +89,7 @@ Partial Public Class frmConfig
 
         If txtSoftCurrMAX.Text = "" Then
             My.Settings.Item("SoftCurrMAXEna") = False
-            My.Settings.Item("SoftCUrrMAX") = SW_LIMIT_MAX
+            My.Settings.Item("SoftCurrMAX") = SW_LIMIT_MAX
             frmMain.SWLimit.dblSoftCurrMAX = SW_LIMIT_MAX
         Else
             My.Settings.Item("SoftCurrMAXEna") = True

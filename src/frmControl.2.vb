@@ -15,7 +15,7 @@ Partial Public Class frmControl
     Public WithEvents txtScrollRow As System.Windows.Forms.TextBox
     Private WithEvents Label2 As System.Windows.Forms.Label
 
-    Private Sub frmControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim osver As OperatingSystem = System.Environment.OSVersion
 
@@ -65,6 +65,9 @@ Partial Public Class frmControl
 
         'データグリッドビューの設定
         SetDataGridViewStyle()
+        ReDim DataGridCol0(DataGridView1.RowCount - 1), DataGridCol1(DataGridView1.RowCount - 1), DataGridCol2(DataGridView1.RowCount - 1), DataGridCol3(DataGridView1.RowCount - 1)
+        ReDim arrayDGVolt(DataGridView1.RowCount - 1), arrayDGAmp(DataGridView1.RowCount - 1), arrayDGTime(DataGridView1.RowCount - 1), arrayDGMode(DataGridView1.RowCount - 1)
+        ReDim prCtrl(DataGridView1.RowCount - 1)
 
         udVolt.BackColor = System.Drawing.SystemColors.Window
         udCurr.BackColor = System.Drawing.SystemColors.Window

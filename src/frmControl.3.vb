@@ -313,8 +313,8 @@ Partial Public Class frmControl
                     gbDeltaR.Enabled = True
                     ' When a sequence stops, setpoints, protection levels and output state are
                     ' requested again, so the panel shows the instrument's values.
-                    frmMain.EnqueSend("VOLT", frmMain.SendStateNum.REQ_VOLT)
-                    frmMain.EnqueSend("CURR", frmMain.SendStateNum.REQ_CURR)
+                    frmMain.EnqueSend("VOLT?", frmMain.SendStateNum.REQ_VOLT)
+                    frmMain.EnqueSend("CURR?", frmMain.SendStateNum.REQ_CURR)
                     frmMain.EnqueSend("VOLT:PROT?", frmMain.SendStateNum.REQ_OVP)
                     frmMain.EnqueSend("CURR:PROT?", frmMain.SendStateNum.REQ_OCP)
                     frmMain.EnqueSend("OUTP?", frmMain.SendStateNum.REQ_SEQ_RESET)

@@ -250,6 +250,7 @@ Partial Public Class frmControl
     ''' 
     ''' -------------------------------------------------------------------------------------
     Private Sub txtVoltUp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVoltUp.TextChanged
+        txtVoltUp.BackColor = Color.Yellow
     End Sub
     ''' -------------------------------------------------------------------------------------
     '''  [イベント] 電圧下限値の入力を完了
@@ -289,6 +290,7 @@ Partial Public Class frmControl
     ''' 
     ''' -------------------------------------------------------------------------------------
     Private Sub txtVoltLo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVoltLo.TextChanged
+        txtVoltLo.BackColor = Color.Yellow
     End Sub
     ''' -------------------------------------------------------------------------------------
     '''  [イベント] 電流上限値の入力を完了
@@ -329,6 +331,7 @@ Partial Public Class frmControl
     ''' 
     ''' -------------------------------------------------------------------------------------
     Private Sub txtCurrUp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCurrUp.TextChanged
+        txtCurrUp.BackColor = Color.Yellow
     End Sub
     ''' -------------------------------------------------------------------------------------
     '''  [イベント] プログラムループ回数の入力を完了

@@ -21,6 +21,11 @@ Partial Public Class frmControl
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            ' Mono's DataGridView takes its 1,048,576 rows out one at a time from the front when it is
+            ' disposed, which never ends; there the grid is left to the garbage collector.
+            If disposing AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                DataGridView1.Parent.Controls.Remove(DataGridView1)
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try

@@ -53,6 +53,13 @@ Partial Public Class frmFunction
     Dim blnFncRcvEnd As Boolean = False
     Dim CommandType As Integer
     ''' <summary>
+    ''' Values of CommandType: 0 reads the settings from the device, 1 sends them.
+    ''' </summary>
+    Enum CommandTypeMode
+        StateRcv = 0
+        StateSnd = 1
+    End Enum
+    ''' <summary>
     ''' VB array bounds are inclusive, so this holds 77 entries, indices 0 through 76. The receive
     ''' and send buffers are declared the same size, so an index that is valid in one is valid in
     ''' the other.

@@ -729,7 +729,7 @@ Partial Public Class frmMain
 #Region " Form1_Close "
 
     Public Sub FWUpdata_Enabled_True()
-
+        tsmFwverUpdata.Enabled = True
     End Sub
 
 
@@ -1107,6 +1107,150 @@ Partial Public Class frmMain
 
 #End Region
 
+#Region " Data Analyze "
+
+    ''' <summary>
+    ''' Handles one reply line on the UI thread, by the tag of the command in flight, then ends
+    ''' DataSend's wait so the next command can go.
+    ''' </summary>
+    Private Sub DataAnalyze(ByVal str As String)
+        Try
+            Select Case ssnStat
+                Case SendStateNum.WAIT_ACK_ADDR
+                    respDevice.Set()
+                Case SendStateNum.ACK_OFF
+                    blnAckOff = True
+                Case SendStateNum.REQ_IDN
+                    pspPS(intDevAddr).strName = str
+                    ' InitialSequence goes on first: a reply outside the series makes GetTypeParam
+                    ' join its thread.
+                    respDevice.Set()
+                    Dim strIdn() As String = str.Split(","c)
+                    ToolStripStatusLabel1.Text = strIdn(Math.Min(1, strIdn.Length - 1))
+                    GetTypeParam(pspPS(intDevAddr))
+                Case SendStateNum.REQ_PARA
+                    pspPS(intDevAddr).intPara = CInt(str)
+                Case SendStateNum.REQ_VOLT
+                    pspPS(intDevAddr).dblVolt = CDbl(str)
+                Case SendStateNum.REQ_CURR
+                    pspPS(intDevAddr).dblCurr = CDbl(str)
+                Case SendStateNum.REQ_OVP
+                    pspPS(intDevAddr).dblOvp = CDbl(str)
+                Case SendStateNum.REQ_OCP
+                    pspPS(intDevAddr).dblOcp = CDbl(str)
+                Case SendStateNum.REQ_DELTA_R
+                    ' A model without the resistance option answers ERR.
+                    If IsNumeric(str) Then
+                        pspPS(intDevAddr).dblDeltaR = CDbl(str)
+                        pspPS(intDevAddr).blnDeltaR_Ena = True
+                    End If
+                Case SendStateNum.REQ_MODE
+                    ' The last reply of the handshake: the control panel takes the identified
+                    ' ranges and the device's setpoints.
+                    If IsNumeric(str) Then
+                        pspPS(intDevAddr).intOutMode = CInt(str)
+                        pspPS(intDevAddr).blnSlew_Ena = True
+                    End If
+                    frmControl.frmControlInitialize(pspPS(intDevAddr))
+                Case SendStateNum.REQ_OUT, SendStateNum.REQ_SEQ_RESET
+                    If str = "ON" Then
+                        pspPS(intDevAddr).intOutput = OUT_ON
+                    ElseIf str = "OFF" Then
+                        pspPS(intDevAddr).intOutput = OUT_OFF
+                    End If
+                    pspPS(intDevAddr).intOutputOld = pspPS(intDevAddr).intOutput
+                Case SendStateNum.REQ_SEQ_MODE
+                    blnSeqMode = (str = "1")
+                Case SendStateNum.REQ_SEQ_STAT
+                    blnSeqRun = (str = "1")
+                Case SendStateNum.REQ_MEAS_VOLT
+                    pspPS(intDevAddr).dblMeasVolt = CDbl(str)
+                    pspPS(intDevAddr).dblMeasPow = pspPS(intDevAddr).dblMeasVolt * pspPS(intDevAddr).dblMeasCurr
+                Case SendStateNum.REQ_MEAS_CURR
+                    pspPS(intDevAddr).dblMeasCurr = CDbl(str)
+                    pspPS(intDevAddr).dblMeasPow = pspPS(intDevAddr).dblMeasVolt * pspPS(intDevAddr).dblMeasCurr
+                    ' One sample for the real-time viewer; every fifth wakes its redraw thread.
+                    If chkRealview.Checked Then
+                        With frmRealTimeViewer
+                            .dblVoltProt(.intArraySetCnt) = pspPS(intDevAddr).dblMeasVolt
+                            .dblCurrProt(.intArraySetCnt) = pspPS(intDevAddr).dblMeasCurr
+                            .intArraySetCnt += 1
+                            If .intArraySetCnt > 4 Then
+                                .intArraySetCnt = 0
+                                System.Array.Copy(.dblVoltProt, .dblVoltProtCopy, 5)
+                                System.Array.Copy(.dblCurrProt, .dblCurrProtCopy, 5)
+                                .SetMeasData(CLng(Int(tspnElapsedTime.TotalSeconds)))
+                                .viewerReady.Set()
+                            End If
+                        End With
+                    End If
+                Case SendStateNum.REQ_MEAS_STAT
+                    pspPS(intDevAddr).lngStatus = CLng(str)
+                    sbPsStatus.Clear()
+                    If (pspPS(intDevAddr).lngStatus And STAT_DDON_STS) > 0 Then
+                        sbPsStatus.Append("OUT ON")
+                    Else
+                        sbPsStatus.Append("OUT OFF")
+                    End If
+                    MonitorRenewal()
+                Case SendStateNum.REQ_FREE
+                    Dim mFreeCmd As New FreeCmdDelegate(AddressOf frmFreeCmd.RcvFreeCmd)
+                    mFreeCmd(str)
+                Case SendStateNum.SYST_SINK To SendStateNum.SYST_FAN, SendStateNum.SYST_PRES_MODE To SendStateNum.MEM_REC_MODE, _
+                     SendStateNum.SYST_COMM_SER_BAUD To SendStateNum.ALM_CONT_PL
+                    ' OK, the answer to a setting, only ends the wait.
+                    If str = "OK" Then
+                        Exit Select
+                    End If
+                    If ssnStat = SendStateNum.SYST_FAN AndAlso Not frmFunction.Visible Then
+                        ' The handshake's SYST:FAN? opens the fan row of frmFunction.
+                        bln400NFnc_Ena = (str = "ON" OrElse str = "OFF")
+                    ElseIf frmFunction.Visible Then
+                        FunctionAnalyze(ssnStat, str)
+                    End If
+            End Select
+        Catch ex As Exception
+        End Try
+        receiveDone.Set()
+    End Sub
+
+    ''' <summary>
+    ''' Hands a FUNCTION query's answer to frmFunction's receive handler for its tag.
+    ''' </summary>
+    Private Sub FunctionAnalyze(ByVal ssn As SendStateNum, ByVal str As String)
+        Select Case ssn
+            Case SendStateNum.SYST_SINK : frmFunction.Syst_Sink(str)
+            Case SendStateNum.OUTP_MODE : frmFunction.Rcv_Outp_Mode(str)
+            Case SendStateNum.VOLT_SLEW_RIS : frmFunction.Rcv_Volt_Slew_Ris(str)
+            Case SendStateNum.VOLT_SLEW_FALL : frmFunction.Rcv_Volt_Slew_Fall(str)
+            Case SendStateNum.CURR_SLEW_RIS : frmFunction.Rcv_Curr_Slew_Ris(str)
+            Case SendStateNum.CURR_SLEW_FALL : frmFunction.Rcv_Curr_Slew_Fall(str)
+            Case SendStateNum.OUTP_DEL_ON : frmFunction.Outp_Del_On(str)
+            Case SendStateNum.OUTP_DEL_OFF : frmFunction.Outp_Del_Off(str)
+            Case SendStateNum.SYST_TRIP_MODE : frmFunction.Syst_Trip_Mode(str)
+            Case SendStateNum.OUTP_EXT_MODE : frmFunction.Outp_Ext_Mode(str)
+            Case SendStateNum.MEAS_MVAV : frmFunction.Meas_Mvav(str)
+            Case SendStateNum.MEAS_CORR_MODE : frmFunction.Meas_Corr_Mode(str)
+            Case SendStateNum.SYST_FAN : frmFunction.Syst_Fan(str)
+            Case SendStateNum.SYST_PRES_MODE : frmFunction.Syst_Pres_Mode(str)
+            Case SendStateNum.OUTP_HOT : frmFunction.Outp_Hot(str)
+            Case SendStateNum.SYST_MON_MODE : frmFunction.Syst_Mon_Mode(str)
+            Case SendStateNum.SYST_KEYL_MODE : frmFunction.Syst_Keyl_Mode(str)
+            Case SendStateNum.MEM_REC_MODE : frmFunction.Mem_Rec_Mode(str)
+            Case SendStateNum.SYST_COMM_SER_BAUD : frmFunction.Syst_Comm_Ser_Baud(str)
+            Case SendStateNum.SYST_COMM_SER_PAR : frmFunction.Syst_Comm_Ser_Par(str)
+            Case SendStateNum.SYST_CONT_VOLT_MODE : frmFunction.Syst_Cont_Volt_Mode(str)
+            Case SendStateNum.SYST_CONT_CURR_MODE : frmFunction.Syst_Cont_Curr_Mode(str)
+            Case SendStateNum.RES : frmFunction.Res(str)
+            Case SendStateNum.SYST_SER : frmFunction.Syst_Ser(str)
+            Case SendStateNum.ALM_CONT_CV : frmFunction.Alm_Cont_Cv(str)
+            Case SendStateNum.ALM_CONT_CC : frmFunction.Alm_Cont_Cc(str)
+            Case SendStateNum.ALM_CONT_PL : frmFunction.Alm_Cont_Pl(str)
+        End Select
+    End Sub
+
+#End Region
+
 #Region " Communication Send Command "
 
     ''' <summary>
@@ -1369,6 +1513,7 @@ Partial Public Class frmMain
     ''' Windows message that turns a control's repainting off (wParam 0) or back on (wParam 1).
     ''' </summary>
     Public Const WM_SETREDRAW As Integer = 11
+    <DllImport("user32.dll", CharSet:=CharSet.Auto)> _
     Public Shared Function SendMessage(ByVal hWnd As HandleRef, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     End Function
     ''' <summary>
@@ -2020,6 +2165,7 @@ Line_800:
         seStopEvent.blnStopEvent_Ena = False
         mfLogData.blnMeasFileEna = False
         frmControl.cmbAddr_Enab_True() '★TP6
+        FWUpdata_Enabled_True()
     End Sub
 #End Region
 

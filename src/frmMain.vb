@@ -1046,7 +1046,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ConnectCallback(ByVal ar As IAsyncResult)
         If sockClient.Connected Then
-            sockClient.BeginReceive(soClientRcv.bytBuff, 0, 1024, SocketFlags.None, AddressOf ReceiveCallback, soClientRcv)
+            sockClient.BeginReceive(soClientRcv.bytBuff, 0, 1024, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
         End If
     End Sub
 
@@ -1056,7 +1056,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ReceiveCallback(ByVal ar As IAsyncResult)
         Try
-            Dim intCnt As Integer = sockClient.EndReceive(ar)
+            ' Ended on the socket it was started on: after a reconnect, a receive still pending on the
+            ' closed socket must not end on the new one.
+            Dim intCnt As Integer = CType(ar.AsyncState, Socket).EndReceive(ar)
             Dim mAnalyze As New DataAnalyzeDelegate(AddressOf DataAnalyze)
             Dim intCount As Integer = 0
             Dim str As String = sbRcvData.SetData(Encoding.ASCII.GetString(soClientRcv.bytBuff, 0, intCnt))

@@ -66,7 +66,7 @@ Public Module Ui
     Public Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal seconds As Double = 15, Optional ByVal what As String = "condition")
         Dim sw As Stopwatch = Stopwatch.StartNew
         Do Until cond()
-            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("timed out waiting for " & what)
+            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("timed out waiting for " & what & "; messages: " & String.Join(" | ", Messages))
             Application.DoEvents()
             Thread.Sleep(10)
         Loop
@@ -110,6 +110,13 @@ Public Module Device
         If line Is Nothing OrElse Not line.StartsWith("listening") Then Throw New InvalidOperationException("stand-in did not start: " & line)
     End Sub
 
+    ''' <summary>
+    ''' Freezes (STOP) or thaws (CONT) the stand-in: a unit that stops answering, link still open.
+    ''' </summary>
+    Public Sub Signal(ByVal sig As String)
+        Process.Start("kill", "-" & sig & " " & prcDevice.Id).WaitForExit()
+    End Sub
+
     Public Sub [Stop]()
         If prcDevice IsNot Nothing AndAlso Not prcDevice.HasExited Then
             prcDevice.Kill()
@@ -139,6 +146,10 @@ Public Module App
 
     Public Function Main() As frmMain
         Return Global.WindowsApplication.My.MyProject.Forms.frmMain
+    End Function
+
+    Friend Function Forms() As Global.WindowsApplication.My.MyProject.MyForms
+        Return Global.WindowsApplication.My.MyProject.Forms
     End Function
 
     Public Sub StartMain()

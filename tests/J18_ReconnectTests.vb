@@ -1,0 +1,28 @@
+Partial Public Class AppTests
+
+    <Fact>
+    Public Sub J18a_SilentUnit_TakesLinkOffline()
+        Ui.Run(Sub()
+                   App.Connect()
+                   Device.Signal("STOP")
+                   Try
+                       WaitFor(Function() App.Main.ToolStripStatusLabel1.Text = "(未接続)", 30, "offline")
+                       Assert.Equal(frmMain.AppStateNum.APP_OFFLINE, App.Main.intAppStat)
+                       WaitFor(Function() Find(Of RichTextBox)(App.Forms.frmMonitor, "richTextBox").Text.Contains("電源装置無応答"), 5, "log entry")
+                   Finally
+                       Device.Signal("CONT")
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J18b_ClickOnUnconnected_Reconnects()
+        Ui.Run(Sub()
+                   App.Connect()
+                   Assert.Equal("(未接続)", App.Main.ToolStripStatusLabel1.Text)
+                   App.Main.ToolStripStatusLabel1.PerformClick()
+                   WaitFor(Function() App.Main.ToolStripStatusLabel1.Text.StartsWith("ZX400L /") AndAlso App.Main.intAppStat = frmMain.AppStateNum.APP_PROGRAM_STOP, 30, "handshake again")
+               End Sub)
+    End Sub
+
+End Class

@@ -68,6 +68,12 @@ Partial Public Class frmControl
         ReDim DataGridCol0(DataGridView1.RowCount - 1), DataGridCol1(DataGridView1.RowCount - 1), DataGridCol2(DataGridView1.RowCount - 1), DataGridCol3(DataGridView1.RowCount - 1)
         ReDim arrayDGVolt(DataGridView1.RowCount - 1), arrayDGAmp(DataGridView1.RowCount - 1), arrayDGTime(DataGridView1.RowCount - 1), arrayDGMode(DataGridView1.RowCount - 1)
         ReDim prCtrl(DataGridView1.RowCount - 1)
+        ' Cell checks: a number is digits with an optional sign; times run 0.1 to 9999.9 s in
+        ' steps of 0.1, as frmImport gives them.
+        number = New System.Text.RegularExpressions.Regex("^-?[0-9.]+$")
+        dbl_TIME_MIN = 0.1
+        dbl_TIME_MAX = 9999.9
+        dbl_TIME_FORMAT = "0.0"
 
         udVolt.BackColor = System.Drawing.SystemColors.Window
         udCurr.BackColor = System.Drawing.SystemColors.Window

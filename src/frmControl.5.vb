@@ -375,7 +375,9 @@ Partial Public Class frmControl
         Try
 
             '   新規行の作成時はCheckを通さない
-            If e.RowIndex = dgv.NewRowIndex OrElse Not dgv.IsCurrentCellDirty Then
+            ' Only a cell being edited is checked. Mono never sets IsCurrentCellDirty, while a cell
+            ' that is dirty is always in edit mode.
+            If e.RowIndex = dgv.NewRowIndex OrElse Not dgv.IsCurrentCellInEditMode Then
                 Exit Sub
             End If
 

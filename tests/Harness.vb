@@ -12,6 +12,10 @@ Imports Xunit.Sdk
 ''' </summary>
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>
+    ''' Which button of a message box is pressed: 0 the first (OK, Yes), 1 the second (Cancel, No).
+    ''' </summary>
+    Public MsgBoxButton As Integer = 0
     Private ReadOnly qWork As New BlockingCollection(Of Action)
     Private thUi As Thread
     Private WithEvents tmrMsgBox As System.Windows.Forms.Timer
@@ -55,7 +59,7 @@ Public Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
                 Messages.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                CType(f.GetType.GetField("buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Button())(0).PerformClick()
+                CType(f.GetType.GetField("buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Button())(MsgBoxButton).PerformClick()
             End If
         Next
     End Sub
@@ -78,6 +82,28 @@ Public Module Ui
     Public Function Find(Of T As Control)(ByVal frm As Form, ByVal name As String) As T
         Return CType(frm.Controls.Find(name, True)(0), T)
     End Function
+
+    ''' <summary>
+    ''' Types text into a grid cell and leaves it, as a user does.
+    ''' </summary>
+    Public Sub TypeCell(ByVal g As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal text As String)
+        g.CurrentCell = g(col, row)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        g.CurrentCell = g(col, row + 1)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a button as a user does, first bringing forward the tab page it sits on.
+    ''' </summary>
+    Public Sub Click(ByVal btn As Button)
+        Dim c As Control = btn
+        Do While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        Loop
+        btn.PerformClick()
+    End Sub
 
     Public Sub Pump(ByVal seconds As Double)
         Dim sw As Stopwatch = Stopwatch.StartNew

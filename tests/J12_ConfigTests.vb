@@ -1,0 +1,36 @@
+Partial Public Class AppTests
+
+    <Fact>
+    Public Sub J12_ConfigOk_StoresHostPortAndEmptySoftLimit()
+        Ui.Run(Sub()
+                   App.Connect()
+                   Dim settings = Global.WindowsApplication.My.MySettings.Default
+                   settings.SoftCurrMAXEna = True
+                   settings.SoftCurrMAX = 5
+                   App.Main.tsmiConfig.PerformClick()
+                   Dim cfg As frmConfig = App.Forms.frmConfig
+                   Assert.True(cfg.Visible)
+                   Assert.Equal("5.000", Find(Of TextBox)(cfg, "txtSoftCurrMAX").Text)
+                   Find(Of TextBox)(cfg, "txtSoftCurrMAX").Text = ""
+                   cfg.txtHostIp.Text = "127.0.0.2"
+                   cfg.txtHostPort.Text = "50999"
+                   Find(Of Button)(cfg, "btnOk").PerformClick()
+
+                   Dim c As frmMain.ConfigParam
+                   App.Main.GetConfig(c)
+                   Assert.Equal("127.0.0.2", c.strHostIp)
+                   Assert.Equal(50999, c.intHostPort)
+                   Assert.Equal("127.0.0.2", settings.HostIp)
+                   Assert.Equal(50999, settings.HostPort)
+                   ' An emptied soft maximum means no limit: its flag is cleared and the top value stored.
+                   Assert.False(settings.SoftCurrMAXEna)
+                   Assert.Equal(9999.999, settings.SoftCurrMAX)
+                   Assert.Equal(9999.999, App.Main.SWLimit.dblSoftCurrMAX)
+
+                   c.strHostIp = "127.0.0.1"
+                   c.intHostPort = Device.Port
+                   App.Main.SetConfig(c)
+               End Sub)
+    End Sub
+
+End Class

@@ -704,7 +704,7 @@ Public Class frmImport
             Me.Hide()
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             handle_view = New System.Runtime.InteropServices.HandleRef(frmControl.DataGridView1, frmControl.DataGridView1.Handle)
-            SendMessage(handle_view, WM_SETREDRAW, IntPtr.Zero, IntPtr.Zero)
+            frmMain.SendMessage(handle_view, WM_SETREDRAW, IntPtr.Zero, IntPtr.Zero)
             frmControl.blnCellValueChangeDisable = True
 
             waitDlg = New WaitDlg()
@@ -718,7 +718,7 @@ Public Class frmImport
             waitDlg.Close()
             frmControl.blnCellValueChangeDisable = False
             handle_view = New System.Runtime.InteropServices.HandleRef(frmControl.DataGridView1, frmControl.DataGridView1.Handle)
-            SendMessage(handle_view, WM_SETREDRAW, New IntPtr(1), IntPtr.Zero)
+            frmMain.SendMessage(handle_view, WM_SETREDRAW, New IntPtr(1), IntPtr.Zero)
             frmControl.DataGridView1.Invalidate()
 
             System.Windows.Forms.Cursor.Current = pre_mode
@@ -732,7 +732,7 @@ Public Class frmImport
 
         frmControl.blnCellValueChangeDisable = False
         handle_view = New System.Runtime.InteropServices.HandleRef(frmControl.DataGridView1, frmControl.DataGridView1.Handle)
-        SendMessage(handle_view, WM_SETREDRAW, New IntPtr(1), IntPtr.Zero)
+        frmMain.SendMessage(handle_view, WM_SETREDRAW, New IntPtr(1), IntPtr.Zero)
         frmControl.DataGridView1.Invalidate()
 
         System.Windows.Forms.Cursor.Current = pre_mode

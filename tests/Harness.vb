@@ -105,6 +105,21 @@ Public Module Ui
         btn.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Types text into a box and presses Enter, which commits it.
+    ''' </summary>
+    Public Sub Enter(ByVal box As Control, ByVal text As String)
+        box.Text = text
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    ''' <summary>
+    ''' Calls one of a form's private methods, for steps behind a file dialog.
+    ''' </summary>
+    Public Function CallPrivate(ByVal obj As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Return obj.GetType.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(obj, args)
+    End Function
+
     Public Sub Pump(ByVal seconds As Double)
         Dim sw As Stopwatch = Stopwatch.StartNew
         Do While sw.Elapsed.TotalSeconds < seconds

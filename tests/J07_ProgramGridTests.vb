@@ -1,15 +1,15 @@
 Partial Public Class AppTests
 
-    Private Shared Sub EnterProgram(ByVal ctl As frmControl)
+    Private Shared Sub EnterProgram(ByVal ctl As frmControl, Optional ByVal time0 As String = "3", Optional ByVal time1 As String = "4")
         Dim g As DataGridView = ctl.DataGridView1
         TypeCell(g, 0, 0, "12.5")
         TypeCell(g, 1, 0, "2")
-        TypeCell(g, 2, 0, "3")
+        TypeCell(g, 2, 0, time0)
         g.CurrentCell = g(3, 0)
         ctl.ToolStripMenuItem1.PerformClick()
         TypeCell(g, 0, 1, "5")
         TypeCell(g, 1, 1, "1")
-        TypeCell(g, 2, 1, "4")
+        TypeCell(g, 2, 1, time1)
         g.CurrentCell = g(3, 1)
         ctl.ToolStripMenuItem2.PerformClick()
     End Sub
@@ -25,7 +25,7 @@ Partial Public Class AppTests
                    Assert.Equal({"5.00", "1.00", "4.0", "スイープ"}, {ctl.DataGridCol0(1), ctl.DataGridCol1(1), ctl.DataGridCol2(1), ctl.DataGridCol3(1)})
 
                    Dim file As String = Path.Combine(Path.GetTempPath(), "prog_" & Guid.NewGuid.ToString & ".csv")
-                   GetType(frmMain).GetMethod("SaveEditFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(App.Main, {file})
+                   CallPrivate(App.Main, "SaveEditFile", file)
                    Dim lines As String() = IO.File.ReadAllLines(file)
                    Assert.Contains("VER1", lines(0))
                    Assert.Equal("12.50" & vbTab & "2.00" & vbTab & "3.0" & vbTab & "ステップ", lines(9))
@@ -37,7 +37,7 @@ Partial Public Class AppTests
                    MsgBoxButton = 0
                    Assert.Null(ctl.DataGridCol0(0))
 
-                   Assert.True(CBool(GetType(frmMain).GetMethod("OpenEditFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(App.Main, {file})))
+                   Assert.True(CBool(CallPrivate(App.Main, "OpenEditFile", file)))
                    Assert.Equal({"12.50", "2.00", "3.0", "ステップ"}, {ctl.DataGridCol0(0), ctl.DataGridCol1(0), ctl.DataGridCol2(0), ctl.DataGridCol3(0)})
                    Assert.Equal({"5.00", "1.00", "4.0", "スイープ"}, {ctl.DataGridCol0(1), ctl.DataGridCol1(1), ctl.DataGridCol2(1), ctl.DataGridCol3(1)})
                    Assert.Null(ctl.DataGridCol0(2))

@@ -32,6 +32,7 @@ Partial Public Class AppTests
                    App.Main.chkRealview.PerformClick()
                    Assert.False(App.Main.chkRealview.Checked)
                    App.Main.SetOutput(frmMain.OUT_OFF)
+                   WaitFor(Function() App.Main.tsmiConfig.Enabled, 5, "panel unlocked")
                End Sub)
     End Sub
 

@@ -325,7 +325,9 @@ Module PowerSupplyStub
 
         Dim lst As List(Of Unit) = Targets()
         If lst.Count = 0 Then Return Nothing
-        Dim blnPaced As Boolean = lst(0).blnPace OrElse dicPaceBefore(lst(0).intAddr)
+        ' Pacing as it stood when the line came in: PACE OFF is still answered, PACE ACK sent while
+        ' pacing is off is not.
+        Dim blnPaced As Boolean = dicPaceBefore(lst(0).intAddr)
         If blnQueryErr OrElse (blnCmdErr AndAlso blnPaced) Then Return "ERR"
         If lstAnswer.Count > 0 Then Return String.Join(";", lstAnswer)
         If blnPaced Then Return "OK"

@@ -1124,9 +1124,10 @@ Partial Public Class frmMain
                     blnAckOff = True
                 Case SendStateNum.REQ_IDN
                     pspPS(intDevAddr).strName = str
-                    ' InitialSequence goes on first: a reply outside the series makes GetTypeParam
-                    ' join its thread.
+                    ' InitialSequence queues the rest of the handshake and ends first: a reply
+                    ' outside the series makes GetTypeParam take the link offline and join it.
                     respDevice.Set()
+                    thInitSeq.Join()
                     Dim strIdn() As String = str.Split(","c)
                     ToolStripStatusLabel1.Text = strIdn(Math.Min(1, strIdn.Length - 1))
                     GetTypeParam(pspPS(intDevAddr))

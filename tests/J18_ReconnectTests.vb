@@ -9,6 +9,8 @@ Partial Public Class AppTests
                        WaitFor(Function() App.Main.ToolStripStatusLabel1.Text = "(未接続)", 30, "offline")
                        Assert.Equal(frmMain.AppStateNum.APP_OFFLINE, App.Main.intAppStat)
                        WaitFor(Function() Find(Of RichTextBox)(App.Forms.frmMonitor, "richTextBox").Text.Contains("電源装置無応答"), 5, "log entry")
+                       ' Offline, the firmware updaters can be started.
+                       Assert.True(App.Main.tsmFwverUpdata.Enabled)
                    Finally
                        Device.Signal("CONT")
                    End Try
@@ -22,6 +24,27 @@ Partial Public Class AppTests
                    Assert.Equal("(未接続)", App.Main.ToolStripStatusLabel1.Text)
                    App.Main.ToolStripStatusLabel1.PerformClick()
                    WaitFor(Function() App.Main.ToolStripStatusLabel1.Text.StartsWith("ZX400L /") AndAlso App.Main.intAppStat = frmMain.AppStateNum.APP_PROGRAM_STOP, 30, "handshake again")
+                   Assert.False(App.Main.tsmFwverUpdata.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J18c_UnitOutsideTheSeries_IsRefused()
+        Ui.Run(Sub()
+                   App.Connect()
+                   Device.Stop()
+                   WaitFor(Function() App.Main.ToolStripStatusLabel1.Text = "(未接続)", 30, "offline")
+                   Device.Start("--units 1:PX100")
+                   Messages.Clear()
+                   App.Main.ToolStripStatusLabel1.PerformClick()
+                   WaitFor(Function() Messages.Any(Function(m) m.Contains("ZXシリーズ専用")), 30, "refusal")
+                   Assert.Equal("(未接続)", App.Main.ToolStripStatusLabel1.Text)
+                   Assert.Equal(frmMain.AppStateNum.APP_OFFLINE, App.Main.intAppStat)
+
+                   Device.Stop()
+                   Device.Start()
+                   App.Main.ToolStripStatusLabel1.PerformClick()
+                   WaitFor(Function() App.Main.intAppStat = frmMain.AppStateNum.APP_PROGRAM_STOP AndAlso App.Main.ToolStripStatusLabel1.Text.StartsWith("ZX400L /"), 30, "handshake with a ZX unit")
                End Sub)
     End Sub
 

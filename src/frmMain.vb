@@ -346,6 +346,11 @@ Partial Public Class frmMain
     ''' locks.
     ''' </summary>
     Private qSend As New Concurrent.ConcurrentQueue(Of SendReq)
+    ''' <summary>
+    ''' Tags of the queries sent while ACK pacing is off, in order: DataSend does not wait for their
+    ''' replies, so DataAnalyze takes each reply's tag from here.
+    ''' </summary>
+    Private qRcvState As New Concurrent.ConcurrentQueue(Of SendStateNum)
     Private ssnStat As SendStateNum
     Private ssnMeas As SendStateNum = SendStateNum.REQ_MEAS_VOLT
     Private intRetry As Integer = 0
@@ -1112,12 +1117,16 @@ Partial Public Class frmMain
 #Region " Data Analyze "
 
     ''' <summary>
-    ''' Handles one reply line on the UI thread, by the tag of the command in flight, then ends
+    ''' Handles one reply line on the UI thread, by the tag of the command it answers, then ends
     ''' DataSend's wait so the next command can go.
     ''' </summary>
     Private Sub DataAnalyze(ByVal str As String)
+        Dim ssn As SendStateNum
+        If Not qRcvState.TryDequeue(ssn) Then
+            ssn = ssnStat
+        End If
         Try
-            Select Case ssnStat
+            Select Case ssn
                 Case SendStateNum.WAIT_ACK_ADDR
                     respDevice.Set()
                 Case SendStateNum.ACK_OFF
@@ -1205,11 +1214,11 @@ Partial Public Class frmMain
                     If str = "OK" Then
                         Exit Select
                     End If
-                    If ssnStat = SendStateNum.SYST_FAN AndAlso Not frmFunction.Visible Then
+                    If ssn = SendStateNum.SYST_FAN AndAlso Not frmFunction.Visible Then
                         ' The handshake's SYST:FAN? opens the fan row of frmFunction.
                         bln400NFnc_Ena = (str = "ON" OrElse str = "OFF")
                     ElseIf frmFunction.Visible Then
-                        FunctionAnalyze(ssnStat, str)
+                        FunctionAnalyze(ssn, str)
                     End If
             End Select
         Catch ex As Exception
@@ -2049,6 +2058,9 @@ Line_800:
                     Else
                         intRetry = SEND_RETRY_MAX
                     End If
+                    If blnAckOff AndAlso SendData.Cmd.EndsWith("?") Then
+                        qRcvState.Enqueue(ssnStat)
+                    End If
                     Do
                         Select Case cpConfig.intInterface
                             Case IF_RS232C
@@ -2313,6 +2325,7 @@ Line_800:
             qSend.TryDequeue(SendData)
         Loop While qSend.Count
         sbRcvData.Clear()
+        qRcvState = New Concurrent.ConcurrentQueue(Of SendStateNum)
 
         thCtrlMan.Priority = ThreadPriority.AboveNormal
         thCtrlMan.Name = "thCtrlMan"

@@ -143,7 +143,7 @@ Public Module Device
             Port = CType(l.LocalEndpoint, IPEndPoint).Port
             l.Stop()
         End If
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PowerSupplyStub.exe") & """ --port " & Port & " " & args)
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), "PowerSupplyStub.exe") & """ --port " & Port & " " & args)
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
         prcDevice = Process.Start(psi)

@@ -120,13 +120,6 @@ Public Module Ui
         Return obj.GetType.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(obj, args)
     End Function
 
-    Public Sub Pump(ByVal seconds As Double)
-        Dim sw As Stopwatch = Stopwatch.StartNew
-        Do While sw.Elapsed.TotalSeconds < seconds
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop
-    End Sub
 End Module
 
 ''' <summary>
@@ -165,17 +158,6 @@ Public Module Device
         End If
     End Sub
 
-    ''' <summary>
-    ''' Asks the stand-in directly, on a connection of the test's own, after the program's link has
-    ''' been let go.
-    ''' </summary>
-    Public Function Query(ByVal cmd As String) As String
-        Using c As New TcpClient("127.0.0.1", Port), r As New StreamReader(c.GetStream), w As New StreamWriter(c.GetStream)
-            w.Write("ADDR 1;:" & cmd & vbCrLf)
-            w.Flush()
-            Return r.ReadLine()
-        End Using
-    End Function
 End Module
 
 ''' <summary>

@@ -110,7 +110,7 @@ Partial Public Class frmControl
     Public udDeltaRMax As Double
     Public hdnDeltaRVal As Double
 
-    Dim intDevAddr As Integer
+    Dim intDevAddr As Integer = 1
     Dim intPreDevAddr As Integer
 
     ''' <summary>

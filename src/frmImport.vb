@@ -64,9 +64,9 @@ Public Class frmImport
     Public PrgMode As String = "ステップ"
 
     ''' <summary>
-    ''' btnOK has DialogResult.OK, so a click also closes the form. The flag is True while the
-    ''' handler validates, so FormClosing cancels the close if a check fails. FormClosing then
-    ''' resets it.
+    ''' FormClosing cancels a close while this is True, and then resets it. btnOK has no
+    ''' DialogResult: its handler closes the form only once the copy is done, so a failed check
+    ''' leaves the form open.
     ''' </summary>
     Private bOKButtonCancel As Boolean = False
 
@@ -667,7 +667,6 @@ Public Class frmImport
         Dim pre_mode As System.Windows.Forms.Cursor
         Dim handle_view As System.Runtime.InteropServices.HandleRef
 
-        bOKButtonCancel = True
         If Me.StartRow = -1 Then
             Me.txtBox_StartRow.Focus()
             Exit Sub
@@ -738,6 +737,7 @@ Public Class frmImport
         System.Windows.Forms.Cursor.Current = pre_mode
 
         bOKButtonCancel = False
+        Me.DialogResult = DialogResult.OK
 
     End Sub
 

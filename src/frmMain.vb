@@ -1223,6 +1223,8 @@ Partial Public Class frmMain
             End Select
         Catch ex As Exception
         End Try
+        ' A reply has come, so no reply is awaited any more.
+        tmMagange.lngTmo = 0
         receiveDone.Set()
     End Sub
 

@@ -22,4 +22,15 @@ Partial Public Class AppTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J05_AddressPick_RevertsToControlledAddress()
+        Ui.Run(Sub()
+                   App.Connect()
+                   Dim cmb As ComboBox = App.Forms.frmControl.cmbAddr
+                   cmb.SelectedIndex = 2
+                   GetType(ComboBox).GetMethod("OnDropDownClosed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cmb, {EventArgs.Empty})
+                   Assert.Equal("ADDR 1", cmb.Text)
+               End Sub)
+    End Sub
+
 End Class

@@ -1,21 +1,38 @@
 Partial Public Class AppTests
 
     <Fact>
-    Public Sub J08_ProgramRun_StepThenSweep_EndsStoppedWithOutputOff()
+    Public Sub J08_ProgramRun_TwoLoopsWithPauseEndStoppedWithOutputOff()
         Ui.Run(Sub()
                    App.Connect()
                    Dim ctl As frmControl = App.Forms.frmControl
                    Dim mon As frmMonitor = App.Forms.frmMonitor
-                   EnterProgram(ctl, "1", "1.5")
+                   Dim lblIndex As Label = Find(Of Label)(mon, "lblPrgIndex")
+                   Dim lblLoop As Label = Find(Of Label)(mon, "lblPrgLoop")
+                   EnterProgram(ctl, "2", "2")
+                   Enter(ctl.txtPrgLoop, "2")
                    ctl.chkProgStop.Checked = True
                    Click(Find(Of Button)(ctl, "btnPrgStart"))
-                   WaitFor(Function() Find(Of Label)(mon, "lblPrgIndex").Text = "1 / 2", 10, "first row")
-                   WaitFor(Function() Find(Of Label)(mon, "lblPrgIndex").Text = "2 / 2", 10, "second row")
+                   WaitFor(Function() lblIndex.Text = "1 / 2" AndAlso lblLoop.Text = "1 / 2", 10, "first row")
+                   Click(Find(Of Button)(ctl, "btnPrgPause"))
+                   WaitFor(Function() App.Main.intAppStat = frmMain.AppStateNum.APP_PROGRAM_PAUSE, 5, "pause")
+                   Messages.Clear()
+                   Click(Find(Of Button)(ctl, "btnPrgStart"))
+                   Assert.Contains("プログラム制御を再開します", Messages.Single)
+                   ' Well past the reply timeout of the last paced command.
+                   WaitFor(Function() lblIndex.Text = "2 / 2" AndAlso lblLoop.Text = "2 / 2", 20, "second loop")
                    WaitFor(Function() App.Main.intAppStat = frmMain.AppStateNum.APP_PROGRAM_STOP, 10, "program end")
                    WaitFor(Function() Find(Of Label)(mon, "lblOut").Text = "OUT OFF", 10, "OUT OFF at the end")
                    ' The last row's setpoint stays on the device.
                    App.Main.SetFreeCmd("VOLT?")
                    WaitFor(Function() App.Forms.frmFreeCmd.txtRcv.Text = "5.00", 10, "last setpoint")
+
+                   ' Stopped before its end, the program leaves the output off too.
+                   Click(Find(Of Button)(ctl, "btnPrgStart"))
+                   WaitFor(Function() Find(Of Label)(mon, "lblOut").Text = "OUT ON", 10, "restart")
+                   Click(Find(Of Button)(ctl, "btnPrgStop"))
+                   Assert.Equal(frmMain.AppStateNum.APP_PROGRAM_STOP, App.Main.intAppStat)
+                   WaitFor(Function() Find(Of Label)(mon, "lblOut").Text = "OUT OFF", 10, "OUT OFF after stop")
+                   Enter(ctl.txtPrgLoop, "1")
                    ctl.chkProgStop.Checked = False
                End Sub)
     End Sub

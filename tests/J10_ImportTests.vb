@@ -6,17 +6,28 @@ Partial Public Class AppTests
                    App.Connect()
                    Dim file As String = Path.Combine(Path.GetTempPath(), "meas_" & Guid.NewGuid.ToString & ".csv")
                    IO.File.WriteAllText(file, "time,volt,curr" & vbCrLf & "0,1.5,0.5" & vbCrLf & "1,2.5,0.7" & vbCrLf & "2,3.5,0.9" & vbCrLf & "3,4.5,1.1" & vbCrLf)
-                   ' As File > import does after its file dialog.
+                   ' As File > import does after its file dialog: modal, the steps run while it is shown.
                    Dim imp As New frmImport
                    imp.FilePath = file
-                   imp.Show()
-                   Enter(imp.txtBox_StartRow, "2")
-                   Enter(imp.txtBox_Voltage, "2")
-                   Enter(imp.txtBox_Current, "3")
-                   Enter(imp.txtBox_Interval, "2")
-                   Enter(imp.txtBox_CtlTime, "1.5")
-                   imp.btnOK.PerformClick()
-                   imp.Close()
+                   Dim err As Exception = Nothing
+                   AddHandler imp.Shown, Sub()
+                                             Try
+                                                 ' Without the start row, OK keeps the dialog open.
+                                                 imp.btnOK.PerformClick()
+                                                 Assert.True(imp.Visible)
+                                                 Enter(imp.txtBox_StartRow, "2")
+                                                 Enter(imp.txtBox_Voltage, "2")
+                                                 Enter(imp.txtBox_Current, "3")
+                                                 Enter(imp.txtBox_Interval, "2")
+                                                 Enter(imp.txtBox_CtlTime, "1.5")
+                                                 imp.btnOK.PerformClick()
+                                             Catch ex As Exception
+                                                 err = ex
+                                                 imp.Close()
+                                             End Try
+                                         End Sub
+                   Assert.Equal(DialogResult.OK, imp.ShowDialog(App.Main))
+                   If err IsNot Nothing Then Throw err
                    Dim ctl As frmControl = App.Forms.frmControl
                    ' Every second row from row 2: the samples at 0 s and 2 s.
                    Assert.Equal({"1.50", "0.50", "1.5"}, {ctl.DataGridCol0(0), ctl.DataGridCol1(0), ctl.DataGridCol2(0)})

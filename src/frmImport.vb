@@ -64,13 +64,6 @@ Public Class frmImport
     Public PrgMode As String = "ステップ"
 
     ''' <summary>
-    ''' FormClosing cancels a close while this is True, and then resets it. btnOK has no
-    ''' DialogResult: its handler closes the form only once the copy is done, so a failed check
-    ''' leaves the form open.
-    ''' </summary>
-    Private bOKButtonCancel As Boolean = False
-
-    ''' <summary>
     ''' These hold the 0-based cell from the last left click. The context menu items add 1.
     ''' </summary>
     Private SelectedRow As Integer
@@ -251,12 +244,6 @@ Public Class frmImport
 
         ' Must exist before the first paint. Load runs before the form is shown.
         mmf = New CMyMMFile(_file_path, new_line)
-
-    End Sub
-
-    Private Sub frmImport_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = bOKButtonCancel
-        bOKButtonCancel = False
 
     End Sub
 
@@ -722,7 +709,6 @@ Public Class frmImport
 
             System.Windows.Forms.Cursor.Current = pre_mode
             MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            bOKButtonCancel = False
             Exit Sub
         End Try
 
@@ -736,7 +722,8 @@ Public Class frmImport
 
         System.Windows.Forms.Cursor.Current = pre_mode
 
-        bOKButtonCancel = False
+        ' btnOK has no DialogResult, so the form closes only here, after the copy; a failed check
+        ' leaves it open.
         Me.DialogResult = DialogResult.OK
 
     End Sub

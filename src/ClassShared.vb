@@ -50,12 +50,12 @@ Public Class CMyMMFile
         _file_path = file_path
         _new_line = newLine
         ' The file must already exist. The mapping stays open until Dispose.
-        _mmf = MemoryMappedFile.CreateFromFile(_file_path, System.IO.FileMode.Open)
+        _mmf = MemoryMappedFile.CreateFromFile(New System.IO.FileStream(_file_path, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read), Nothing, 0, MemoryMappedFileAccess.Read, Nothing, System.IO.HandleInheritability.None, False)
     End Sub
 
     Public Function GetLine(start As Integer, size As Integer) As String
         ' Offsets are Integer, so lines starting beyond Integer.MaxValue bytes cannot be reached.
-        Using mma = _mmf.CreateViewAccessor(start, size)
+        Using mma = _mmf.CreateViewAccessor(start, size, MemoryMappedFileAccess.Read)
             ' VB array bounds are upper indexes, so the buffer holds size - _new_line bytes and
             ' the trailing newline bytes are dropped. For example, with size 10 and _new_line 2,
             ' bytes 0 to 7 are kept.
@@ -74,7 +74,7 @@ Public Class CMyMMFile
         ' 1バイト文字の場合はペイロードカラムシステムのため除外
         If size <= 2 Then Return ""
 
-        Using mma = _mmf.CreateViewAccessor(start, size)
+        Using mma = _mmf.CreateViewAccessor(start, size, MemoryMappedFileAccess.Read)
             Dim lenTmp = size - (_new_line + 1)
             Dim BufTmp(lenTmp) As Byte
 

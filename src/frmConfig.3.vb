@@ -51,9 +51,8 @@ Partial Public Class frmConfig
         cpConfig.strHostIp = txtHostIp.Text.Trim                  ' Host IP
         cpConfig.intHostPort = CType(txtHostPort.Text.Trim, Integer)                ' Host Port
 
-        ' Unlike the host fields, this value is not checked in the Try above. A non-integer entry
-        ' raises an exception here, after the interface and port fields are already set.
-        cpConfig.intSampSec = CType(txtSampSec.Text.Trim, Integer)
+        ' A non-integer entry keeps the last accepted value, as Enter does in the box.
+        If Not Integer.TryParse(txtSampSec.Text.Trim, cpConfig.intSampSec) Then cpConfig.intSampSec = hdnSampSec
 
         cpConfig.strFilePath = txtFilePath.Text.Trim              ' File Path
         cpConfig.blnFileSave = chkFileSave.Checked                ' FileSave
@@ -61,8 +60,12 @@ Partial Public Class frmConfig
         ' This enable checkbox is separate from the per-bound Ena flags saved below.
         frmMain.SWLimit.blnSoftVoltLim = chkSoftVoltLim.Checked   ' SoftVoltageLimit Enable
 
-        ' Only an exactly empty box counts as unset, because the text is not trimmed. Spaces go on
-        ' to the Double conversion.
+        ' Only an exactly empty box counts as unset. Any other text that is not a number, spaces
+        ' included, goes back to the stored value, as it does on Enter or on leaving the box.
+        If txtSoftVoltMAX.Text <> "" AndAlso Not IsNumeric(txtSoftVoltMAX.Text) Then txtSoftVoltMAX.Text = CDec(My.Settings("SoftVoltMAX")).ToString("F3")
+        If txtSoftVoltmin.Text <> "" AndAlso Not IsNumeric(txtSoftVoltmin.Text) Then txtSoftVoltmin.Text = CDec(My.Settings("SoftVoltmin")).ToString("F3")
+        If txtSoftCurrMAX.Text <> "" AndAlso Not IsNumeric(txtSoftCurrMAX.Text) Then txtSoftCurrMAX.Text = CDec(My.Settings("SoftCurrMAX")).ToString("F3")
+        If txtSoftCurrmin.Text <> "" AndAlso Not IsNumeric(txtSoftCurrmin.Text) Then txtSoftCurrmin.Text = CDec(My.Settings("SoftCurrmin")).ToString("F3")
         If txtSoftVoltMAX.Text = "" Then
             ' An empty maximum clears its enable flag and stores SW_LIMIT_MAX. An empty minimum
             ' stores 0.0 instead.
@@ -116,7 +119,7 @@ Partial Public Class frmConfig
         My.Settings.Item("HostIp") = txtHostIp.Text.Trim
         My.Settings.Item("HostPort") = CType(txtHostPort.Text.Trim, Integer)
 
-        My.Settings.Item("SampSec") = CType(txtSampSec.Text.Trim, Integer)
+        My.Settings.Item("SampSec") = cpConfig.intSampSec
 
         My.Settings.Item("FilePath") = txtFilePath.Text.Trim
         My.Settings.Item("FileSave") = chkFileSave.Checked

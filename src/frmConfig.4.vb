@@ -93,7 +93,7 @@ Partial Public Class frmConfig
                 LblRealVoltMid.Visible = True : LblRealVoltMin.Visible = True
             End If
             '設定値時のから値変更の可能性あり
-            LblRealCurr.Location = New Point(LBLCURR_LOCA_X, LblProgCurr.Location.Y)
+            LblRealCurr.Location = New Point(LBLCURR_LOCA_X, LblRealCurr.Location.Y)
             ' The current labels go to x 175 and the voltage labels to x 162, so both sets of axis
             ' labels fit beside each other.
             LblRealCurrMax.Location = New Point(LBLCURR_LOCA_X, LblRealCurrMax.Location.Y)

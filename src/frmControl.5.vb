@@ -206,11 +206,12 @@ Partial Public Class frmControl
                     lngColCount += 1
 
                     ' This detects whole rows copied with their row header, where each line has 5
-                    ' tab-separated fields. One row has 4 tabs, so 5 fields and 5-5 = 0. Two rows
-                    ' have 9 fields and one CRLF, so (9-5)/1 = 4. Or does not short-circuit, but
-                    ' for one row it only divides doubles by zero, which gives NaN or infinity
+                    ' tab-separated fields. One row has 4 tabs and no CRLF, so 5 fields and 5-5 = 0;
+                    ' a block such as three columns by two rows also has 5 pieces, but a CRLF. Two
+                    ' rows have 9 fields and one CRLF, so (9-5)/1 = 4. Or does not short-circuit,
+                    ' but for one row it only divides doubles by zero, which gives NaN or infinity
                     ' rather than an exception.
-                    If lngColCount - 5 = 0 Or CDbl(lngColCount - 5) / CDbl(lngRowCount) = 4.0 Then
+                    If (lngColCount - 5 = 0 And lngRowCount = 0) Or CDbl(lngColCount - 5) / CDbl(lngRowCount) = 4.0 Then
                         Dim newCellValue As String = ""
 
                         For intCount As Integer = 0 To UBound(aryData) Step 1
@@ -283,9 +284,9 @@ Partial Public Class frmControl
 
             '   選択されたセルに貼り付け
             Dim ary() As String = Split(data, vbCrLf)
-            ' The last CRLF piece is never pasted. Text written back by this form always ends with
-            ' CRLF, so that piece is empty there.
-            For i As Integer = 0 To UBound(ary) - 1
+            ' The last CRLF piece is pasted only when it holds text. Text written back by this form
+            ' always ends with CRLF, so that piece is empty there.
+            For i As Integer = 0 To UBound(ary) - If(ary(UBound(ary)) = "", 1, 0)
                 Dim ary2() As String = Split(ary(i), vbTab)
                 For j As Integer = 0 To UBound(ary2)
                     ' Fields past column 3 or row 1048575 are dropped, not wrapped.
@@ -342,7 +343,7 @@ Partial Public Class frmControl
                     Dim lngColCount As Integer = UBound(aryhai)
                     lngColCount += 1
 
-                    If lngColCount - 5 = 0 Or CDbl(lngColCount - 5) / CDbl(lngRowCount) = 4.0 Then
+                    If (lngColCount - 5 = 0 And lngRowCount = 0) Or CDbl(lngColCount - 5) / CDbl(lngRowCount) = 4.0 Then
                         str = str.Trim
                         Dim newCellValue As String = ""
 
@@ -500,7 +501,7 @@ Partial Public Class frmControl
                         DataGridCol1(intRow) = Nothing
 
                     ElseIf douValue <= 0 Then
-                        DataGridCol1(intRow) = 0.ToString("F" & pspCtrl.intVolt_Digit.ToString)
+                        DataGridCol1(intRow) = 0.ToString("F" & pspCtrl.intCurr_Digit.ToString)
 
                     End If
                 Case 2

@@ -15,7 +15,8 @@ Partial Public Class frmFunction
                     If (CommandType = 0) Then
                         Check_Device_Property()
                     End If
-                    frmMain.Function_Num = frmMain.SendStateNum.SYST_SINK
+                    ' With no device (NONE), Check_Device_Property has ended the round.
+                    If frmMain.Function_Num <> frmMain.SendStateNum.FUNCTION_END Then frmMain.Function_Num = frmMain.SendStateNum.SYST_SINK
                 Case frmMain.SendStateNum.SYST_SINK
                     'シンクモード
                     If (CommandType = 0) Then

@@ -216,8 +216,8 @@ Partial Public Class frmFunction
             strBuf = SR.ReadLine()
             strRead_Device = strBuf
 
-            ' In a ZX file this is index 0, which is skipped. The ZX sink line that follows is
-            ' index 1, and OUTP_MODE then lands on index 2, the index Rcv_Outp_Mode fills.
+            ' This is index 0, which is skipped. The sink line that follows is index 1, and
+            ' OUTP_MODE then lands on index 2, the index Rcv_Outp_Mode fills.
             strBuf = SR.ReadLine()
 
             'FUNCTIONデータをコントロールにセットする
@@ -230,6 +230,9 @@ Partial Public Class frmFunction
                 ' controls.
                 ComboData_Set(frmMain.SendStateNum.SYST_SINK, CmbSystSink, LblOutpMode, CInt(strBuf))
 
+            Else
+                ' The sink line (index 1) is written for every unit and is not loaded here.
+                strBuf = SR.ReadLine()
             End If
 
             '0=CV 優先（高速）
@@ -309,6 +312,7 @@ Partial Public Class frmFunction
                 strBuf = SR.ReadLine()
                 strBuf = SR.ReadLine()
             Else
+                strBuf = SR.ReadLine()
                 strBuf = SR.ReadLine()
             End If
 

@@ -173,15 +173,15 @@ Public Class frmImport
     End Function
 
     ''' <summary>
-    ''' Reads bytes from the start of the file up to the first run of CR/LF bytes, and stores the
-    ''' length of that run. Throws if the file ends before any CR or LF is found.
+    ''' Reads bytes from the start of the file up to the end of the first line terminator (CR, LF
+    ''' or CRLF), and stores its length. Throws if the file ends before any CR or LF is found.
     ''' </summary>
     Private Sub chk_new_line()
         Dim buf As Integer
 
         new_line = 0
 
-        Using fs As New System.IO.FileStream(_file_path, IO.FileMode.Open)
+        Using fs As New System.IO.FileStream(_file_path, IO.FileMode.Open, IO.FileAccess.Read)
             Do
                 buf = fs.ReadByte()
                 If buf = -1 Then
@@ -190,8 +190,12 @@ Public Class frmImport
                     Else
                         Throw New InvalidCsvFoundException("改行コードを検出できませんでした")
                     End If
-                ElseIf buf = 13 Or buf = 10 Then
+                ElseIf buf = 13 And new_line = 0 Then
                     new_line += 1
+                ElseIf buf = 10 Then
+                    ' LF ends the terminator, so a blank line after it is not counted.
+                    new_line += 1
+                    Exit Do
                 Else 'buf = 13 = vbCr   buf = 10 = vbLf 
                     If new_line > 0 Then
                         Exit Do
@@ -218,6 +222,7 @@ Public Class frmImport
         Catch ex As Exception
             waitDlg.Close()
             System.Windows.Forms.Cursor.Current = cur_mode
+            MessageBox.Show(ex.Message, Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
             Exit Sub
         End Try
@@ -832,6 +837,12 @@ Public Class frmImport
                 frmControl.intRow = line_count
 
                 frmControl.DataGridCol3(line_count) = PrgMode
+            Else
+                ' A skipped line leaves no value of an earlier import in its row.
+                frmControl.DataGridCol0(line_count) = Nothing
+                frmControl.DataGridCol1(line_count) = Nothing
+                frmControl.DataGridCol2(line_count) = Nothing
+                frmControl.DataGridCol3(line_count) = Nothing
             End If
 
             start_idx += IntervalData

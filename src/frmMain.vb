@@ -1057,13 +1057,15 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Same split as SerialPort_DataReceived, on the socket's callback thread. The next receive is
-    ''' posted on every path that returns normally.
+    ''' posted on every path that returns normally, unless the unit has closed the link.
     ''' </summary>
     Private Sub ReceiveCallback(ByVal ar As IAsyncResult)
         Try
             ' Ended on the socket it was started on: after a reconnect, a receive still pending on the
             ' closed socket must not end on the new one.
             Dim intCnt As Integer = CType(ar.AsyncState, Socket).EndReceive(ar)
+            ' Zero bytes: the unit closed the link, so no further receive is posted.
+            If intCnt = 0 Then Exit Sub
             Dim mAnalyze As New DataAnalyzeDelegate(AddressOf DataAnalyze)
             Dim intCount As Integer = 0
             Dim str As String = sbRcvData.SetData(Encoding.ASCII.GetString(soClientRcv.bytBuff, 0, intCnt))
@@ -1560,7 +1562,7 @@ Partial Public Class frmMain
         Dim iCol, jCol As Integer
         Dim tabchar As String = vbTab
 
-        Dim blnVerCheck As Boolean
+        Dim blnVerCheck As Boolean = True
         Dim sbLine As New Text.StringBuilder(1024)
         Dim strPrgmode As New Text.StringBuilder(1024)
         Dim sr As System.IO.StreamReader = Nothing
@@ -1581,7 +1583,7 @@ Partial Public Class frmMain
                 ' writes it as the second field.
                 If sbLine.ToString.IndexOf("VER1") <= 0 Then
                     blnVerCheck = False
-                    Return blnVerCheck
+                    Exit Try
                 End If
 
             Else
@@ -1709,6 +1711,7 @@ Partial Public Class frmMain
                 End If
             Next
         Catch ex As Exception
+            blnVerCheck = False
         Finally
             If sr IsNot Nothing Then
                 sr.Close()
@@ -1726,7 +1729,7 @@ Partial Public Class frmMain
 
         End If
 
-        Return True
+        Return blnVerCheck
     End Function
 
     ''' <summary>
@@ -1855,6 +1858,8 @@ Partial Public Class frmMain
             ' The full reply is kept in strDevice_Info before strName is cut down.
             strDevice_Info = psp.strName
 
+            ' A model code that matches none of the blocks above has no rating. It goes on to the
+            ' handling of a unit outside the series below.
             If bln = True Then
                 ' Keeps the text between the first and second comma: "A,B,C,D" becomes "B".
                 intIndexNum = psp.strName.IndexOf(",")
@@ -1862,7 +1867,6 @@ Partial Public Class frmMain
                 psp.strName = psp.strName.Substring(intIndexNum + 1, intindexend - intIndexNum - 1)
 
 
-            End If
             '----装置パラメータ---      
             psp.dblVolt_min = 0
             psp.dblCurr_min = 0
@@ -1915,6 +1919,7 @@ Partial Public Class frmMain
             ' The monitor's per-unit labels follow intPara.
             frmMonitor.Para_Dev_Set(psp.intPara) '★データの枝番を変更
             Exit Sub
+            End If
         End If
 
         '---非該当時(ZX以外)の処理---
@@ -2768,8 +2773,8 @@ Line_800:
                             pmPrgManage.dblSlew = pspPS(intDevAddr).dblCurrSlew_min
                         End If
                         EnqueSend("OUTP:MODE 3", SendStateNum.WAIT_ACK)
-                        EnqueSend("CURR:SLEW:RIS " & pmPrgManage.dblSlew.ToString("F" & pspPS(intDevAddr).intVolt_Digit.ToString), SendStateNum.WAIT_ACK)
-                        EnqueSend("CURR:SLEW:FALL " & pmPrgManage.dblSlew.ToString("F" & pspPS(intDevAddr).intVolt_Digit.ToString), SendStateNum.WAIT_ACK)
+                        EnqueSend("CURR:SLEW:RIS " & pmPrgManage.dblSlew.ToString("F" & pspPS(intDevAddr).intCurr_Digit.ToString), SendStateNum.WAIT_ACK)
+                        EnqueSend("CURR:SLEW:FALL " & pmPrgManage.dblSlew.ToString("F" & pspPS(intDevAddr).intCurr_Digit.ToString), SendStateNum.WAIT_ACK)
                         EnqueSend("CURR " & row.dblCurr.ToString("F" & pspPS(intDevAddr).intCurr_Digit.ToString), SendStateNum.WAIT_ACK)
                         EnqueSend("VOLT " & row.dblVolt.ToString("F" & pspPS(intDevAddr).intVolt_Digit.ToString), SendStateNum.WAIT_ACK)
                         EnqueSend("OUTP ON", SendStateNum.WAIT_ACK)
@@ -3661,6 +3666,8 @@ Line_800:
 
         key32 = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\AcroRd32.exe")
         key64 = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\Acrobat.exe")
+        If key32 IsNot Nothing Then key32.Close()
+        If key64 IsNot Nothing Then key64.Close()
 
         If key32 Is Nothing And key64 Is Nothing Then
             MessageBox.Show("Adobe Readerがインストールされていません。" & vbCrLf & _

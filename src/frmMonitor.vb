@@ -205,6 +205,8 @@ Public Class frmMonitor
         ' The timer starts only after the first pass that gets past the offline and init exits.
         If Not Timer.Enabled Then Timer.Enabled = True
         Catch
+            ' A trip whose handling failed part-way is taken up again on the next pass.
+            lngStatusOld = 0
         End Try
     End Sub
 

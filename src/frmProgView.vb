@@ -343,7 +343,7 @@ Public Class frmProgView
         ' commits the value here.
         If numeric = &HDS Then   '値確定
             Dim pointCnt As Integer = CountChar(Me.txtsecDiv.Text, "."c)                            '半角ドットをカウントする
-            If pointCnt <= 1 And CBool(Me.txtsecDiv.Text <> "") And CBool(Me.txtsecDiv.Text <> ".") And IsNumeric(Me.txtsecDiv.Text) Then
+            If pointCnt <= 1 And CBool(Me.txtsecDiv.Text <> "") And CBool(Me.txtsecDiv.Text <> ".") And IsNumeric(Me.txtsecDiv.Text) AndAlso CDbl(Me.txtsecDiv.Text) >= 0 Then
                 Dim dblRevSecDiv As Double
 
                 If Me.txtsecDiv.Text = "0" Then

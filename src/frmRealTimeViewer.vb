@@ -214,10 +214,11 @@ Public Class frmRealTimeViewer
             'スレッド開始後、コマンド実行まで待機
             Dim AccessChart As New ChartRealtimeDelegate(AddressOf ChartRealtime_Access)
             Do
-                ' Reset sits before WaitOne, so a Set that arrives while the previous redraw is
-                ' being queued is dropped. Several Set calls between waits produce one redraw.
-                viewerReady.Reset()
+                ' Reset follows WaitOne, so a Set that arrives after it is kept for the next pass and
+                ' the redraw queued below covers every earlier one. Several Set calls between waits
+                ' produce one redraw.
                 viewerReady.WaitOne()
+                viewerReady.Reset()
                 ' BeginInvoke runs ChartRealtime_Access on the UI thread, which owns the chart,
                 ' and returns without waiting for it.
                 Me.BeginInvoke(AccessChart)
@@ -335,9 +336,9 @@ Public Class frmRealTimeViewer
         End If
         If k = 13 Then
             Dim intBuff As Integer = CountChar(txtMaxVolt.Text, ".")
-            ' For text built from the allowed keys, the dot count and the "" and "." checks keep
-            ' CDbl from failing. The new maximum must exceed dblMinVolt and is capped at 2000.
-            If intBuff <= 1 AndAlso txtMaxVolt.Text <> "" AndAlso txtMaxVolt.Text <> "." AndAlso CDbl(txtMaxVolt.Text) > dblMinVolt Then
+            ' IsNumeric keeps CDbl from failing on pasted text, which the key filter does not see.
+            ' The new maximum must exceed dblMinVolt and is capped at 2000.
+            If intBuff <= 1 AndAlso txtMaxVolt.Text <> "" AndAlso txtMaxVolt.Text <> "." AndAlso IsNumeric(txtMaxVolt.Text) AndAlso CDbl(txtMaxVolt.Text) > dblMinVolt Then
                 If 2000 >= CDbl(txtMaxVolt.Text) Then
                     dblMaxVolt = CDbl(txtMaxVolt.Text)
                     txtMaxVolt.Text = Format(dblMaxVolt, strFormat)
@@ -403,7 +404,7 @@ Public Class frmRealTimeViewer
         If k = 13 Then
             Dim intBuff As Integer = CountChar(txtMaxAmp.Text, ".")
             ' Same rules as the voltage maximum: above dblMinCurr, capped at 2000.
-            If intBuff <= 1 AndAlso txtMaxAmp.Text <> "" AndAlso txtMaxAmp.Text <> "." AndAlso CDbl(txtMaxAmp.Text) > dblMinCurr Then
+            If intBuff <= 1 AndAlso txtMaxAmp.Text <> "" AndAlso txtMaxAmp.Text <> "." AndAlso IsNumeric(txtMaxAmp.Text) AndAlso CDbl(txtMaxAmp.Text) > dblMinCurr Then
                 If 2000 >= CDbl(txtMaxAmp.Text) Then
                     dblMaxCurr = CDbl(txtMaxAmp.Text)
                     txtMaxAmp.Text = Format(dblMaxCurr, strFormat)

@@ -41,6 +41,26 @@ Partial Public Class AppTests
                    Assert.Equal({"12.50", "2.00", "3.0", "ステップ"}, {ctl.DataGridCol0(0), ctl.DataGridCol1(0), ctl.DataGridCol2(0), ctl.DataGridCol3(0)})
                    Assert.Equal({"5.00", "1.00", "4.0", "スイープ"}, {ctl.DataGridCol0(1), ctl.DataGridCol1(1), ctl.DataGridCol2(1), ctl.DataGridCol3(1)})
                    Assert.Null(ctl.DataGridCol0(2))
+
+                   ' A file without the version tag is refused, and the grid takes edits again.
+                   IO.File.WriteAllText(file, "PROGRAM" & vbCrLf & "90.0" & vbCrLf)
+                   Assert.False(CBool(CallPrivate(App.Main, "OpenEditFile", file)))
+                   Assert.True(ctl.blnCheckCell)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J07_GridPaste_TakesTextWithoutLineBreak()
+        Ui.Run(Sub()
+                   App.Connect()
+                   Dim ctl As frmControl = App.Forms.frmControl
+                   Dim g As DataGridView = ctl.DataGridView1
+                   ' A value copied from another program, with no line break after it, is pasted.
+                   Clipboard.SetText("7.5")
+                   g.CurrentCell = g(0, 2)
+                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New KeyEventArgs(Keys.Control Or Keys.V)})
+                   Assert.Equal("7.50", ctl.DataGridCol0(2))
+                   ctl.ProgramEditNew()
                End Sub)
     End Sub
 

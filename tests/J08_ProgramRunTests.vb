@@ -37,4 +37,40 @@ Partial Public Class AppTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J08b_CcSweepOnOneDecimalUnit_SendsCurrentSlewInCurrentDigits()
+        Ui.Run(Sub()
+                   App.Connect()
+                   Dim ctl As frmControl = App.Forms.frmControl
+                   Dim g As DataGridView = ctl.DataGridView1
+                   Device.Stop()
+                   WaitFor(Function() App.Main.ToolStripStatusLabel1.Text = "(未接続)", 30, "offline")
+                   Try
+                       Device.Start("--units 1:ZX1600H")
+                       App.Main.ToolStripStatusLabel1.PerformClick()
+                       WaitFor(Function() App.Main.intAppStat = frmMain.AppStateNum.APP_PROGRAM_STOP AndAlso ctl.pspCtrl.strName = "ZX1600H", 30, "handshake with a unit of one voltage decimal")
+                       ' CC mode, one sweep row from 0 A to 0.5 A over 10 s: 0.05 A/s.
+                       ctl.cmbPrgMode.SelectedIndex = 1
+                       TypeCell(g, 0, 0, "100")
+                       TypeCell(g, 1, 0, "0.5")
+                       TypeCell(g, 2, 0, "10")
+                       g.CurrentCell = g(3, 0)
+                       ctl.ToolStripMenuItem2.PerformClick()
+                       Click(Find(Of Button)(ctl, "btnPrgStart"))
+                       WaitFor(Function() Find(Of Label)(App.Forms.frmMonitor, "lblOut").Text = "OUT ON", 10, "sweep started")
+                       Click(Find(Of Button)(ctl, "btnPrgStop"))
+                       App.Main.SetFreeCmd("CURR:SLEW:RIS?")
+                       WaitFor(Function() App.Forms.frmFreeCmd.txtRcv.Text = "0.05", 10, "current slew")
+                   Finally
+                       ctl.ProgramEditNew()
+                       ctl.cmbPrgMode.SelectedIndex = 0
+                       Device.Stop()
+                       WaitFor(Function() App.Main.ToolStripStatusLabel1.Text = "(未接続)", 30, "offline")
+                       Device.Start()
+                       App.Main.ToolStripStatusLabel1.PerformClick()
+                       WaitFor(Function() App.Main.intAppStat = frmMain.AppStateNum.APP_PROGRAM_STOP AndAlso ctl.pspCtrl.strName = "ZX400L", 30, "handshake with the ZX400L again")
+                   End Try
+               End Sub)
+    End Sub
+
 End Class

@@ -29,6 +29,14 @@ Partial Public Class AppTests
                    Dim rv As frmRealTimeViewer = App.Forms.frmRealTimeViewer
                    Assert.True(rv.Visible)
                    WaitFor(Function() rv.ChartRealtime.Series(0).Points.Any(Function(p) p.YValues(0) = 12.0) AndAlso rv.ChartRealtime.Series(1).Points.Any(Function(p) p.YValues(0) = 1.2), 15, "measured samples")
+                   ' Text pasted into a maximum box, past its key filter, is refused on Enter.
+                   For Each name As String In {"txtMaxVolt", "txtMaxAmp"}
+                       Dim box As TextBox = Find(Of TextBox)(rv, name)
+                       Dim before As String = box.Text
+                       box.Text = "5a"
+                       GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ChrW(13))})
+                       Assert.Equal(before, box.Text)
+                   Next
                    App.Main.chkRealview.PerformClick()
                    Assert.False(App.Main.chkRealview.Checked)
                    App.Main.SetOutput(frmMain.OUT_OFF)

@@ -29,16 +29,28 @@ Partial Public Class AppTests
     End Sub
 
     <Fact>
-    Public Sub J18c_UnitOutsideTheSeries_IsRefused()
+    Public Sub J18c_UnitOutsideTheSeriesOrOfUnknownModel_IsRefused()
         Ui.Run(Sub()
                    App.Connect()
                    Device.Stop()
                    WaitFor(Function() App.Main.ToolStripStatusLabel1.Text = "(未接続)", 30, "offline")
+                   ' The link the unit closed is not read again and again.
+                   Dim cpu As TimeSpan = Process.GetCurrentProcess().TotalProcessorTime
+                   Thread.Sleep(2000)
+                   Assert.InRange((Process.GetCurrentProcess().TotalProcessorTime - cpu).TotalSeconds, 0, 1)
                    Device.Start("--units 1:PX100")
                    Messages.Clear()
                    App.Main.ToolStripStatusLabel1.PerformClick()
                    WaitFor(Function() Messages.Any(Function(m) m.Contains("ZXシリーズ専用")), 30, "refusal")
                    Assert.Equal("(未接続)", App.Main.ToolStripStatusLabel1.Text)
+                   Assert.Equal(frmMain.AppStateNum.APP_OFFLINE, App.Main.intAppStat)
+
+                   ' So is a unit of the series whose model code has no rating here.
+                   Device.Stop()
+                   Device.Start("--units 1:ZX999Q")
+                   Messages.Clear()
+                   App.Main.ToolStripStatusLabel1.PerformClick()
+                   WaitFor(Function() Messages.Any(Function(m) m.Contains("ZXシリーズ専用")), 30, "refusal of an unknown model")
                    Assert.Equal(frmMain.AppStateNum.APP_OFFLINE, App.Main.intAppStat)
 
                    Device.Stop()

@@ -363,7 +363,7 @@ Partial Public Class frmConfig
 
     End Sub
 
-    Private Sub tabControl_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         ' Index 4 has no case and stays on its own tab.
         Select Case TabControl1.SelectedIndex
@@ -455,7 +455,7 @@ Partial Public Class frmConfig
     ''' <summary>
     ''' This handles Click, not CheckedChanged, so only a user click switches the preview.
     ''' </summary>
-    Private Sub RadioButton1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButton1.Click
+    Private Sub RadioButton1_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton1.Click
         Show_Prog_VoltWave()
 
     End Sub
@@ -489,7 +489,7 @@ Partial Public Class frmConfig
         End If
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButton2.Click
+    Private Sub RadioButton2_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton2.Click
         Show_Prog_CurrWave()
 
     End Sub
@@ -520,7 +520,7 @@ Partial Public Class frmConfig
 
     End Sub
 
-    Private Sub RadioButton3_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButton3.Click
+    Private Sub RadioButton3_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton3.Click
         Show_Prog_VoltCurrWave()
 
     End Sub

@@ -29,7 +29,7 @@ Partial Public Class frmConfig
     End Sub
 
     '電圧のみ
-    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
+    Private Sub RadioButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
         ' This handler is wired to Click, so it runs only on a user click and never when Checked
         ' is set in code.
         Show_Real_VoltWave()
@@ -56,7 +56,7 @@ Partial Public Class frmConfig
     End Sub
 
     '電流のみ
-    Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
+    Private Sub RadioButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
         Show_Real_CurrWave()
     End Sub
     Private Sub Show_Real_CurrWave()
@@ -77,7 +77,7 @@ Partial Public Class frmConfig
     End Sub
 
     '電圧電流ボタン
-    Private Sub RadioButton6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton6.Click
+    Private Sub RadioButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton6.Click
         Show_Real_VoltCurrWave()
     End Sub
     Private Sub Show_Real_VoltCurrWave()
@@ -108,7 +108,7 @@ Partial Public Class frmConfig
     End Sub
 
     '電圧
-    Private Sub CheckBox1_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSoftVoltLim.CheckedChanged
+    Private Sub chkSoftVoltLim_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSoftVoltLim.CheckedChanged
         ' Unchecking only disables the inputs; the limit texts themselves are kept.
         If chkSoftVoltLim.Checked = True Then
             txtSoftVoltMAX.Enabled = True : txtSoftVoltmin.Enabled = True
@@ -122,7 +122,7 @@ Partial Public Class frmConfig
     End Sub
 
     '電流
-    Private Sub CheckBox3_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSoftCurrLim.CheckedChanged
+    Private Sub chkSoftCurrLim_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSoftCurrLim.CheckedChanged
         If chkSoftCurrLim.Checked = True Then
             txtSoftCurrMAX.Enabled = True : Label24.Enabled = True
             txtSoftCurrmin.Enabled = True : Label17.Enabled = True

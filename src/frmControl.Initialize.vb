@@ -73,7 +73,7 @@ Partial Public Class frmControl
         number = New System.Text.RegularExpressions.Regex("^-?[0-9.]+$")
         dbl_TIME_MIN = 0.1
         dbl_TIME_MAX = 9999.9
-        dbl_TIME_FORMAT = "0.0"
+        str_TIME_FORMAT = "0.0"
 
         udVolt.BackColor = System.Drawing.SystemColors.Window
         udCurr.BackColor = System.Drawing.SystemColors.Window
@@ -290,7 +290,7 @@ Partial Public Class frmControl
 
     End Sub
 
-    Public Sub set_volt(ByVal volt As Double)
+    Public Sub set_volt_max(ByVal volt As Double)
         udVolt.Maximum = CDec(volt)
     End Sub
 

@@ -370,7 +370,7 @@ Partial Public Class frmControl
     Private Sub DataGridView1_CellValidating(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
 
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim intColCurrnt As Integer, intRowCurrnt As Integer
+        Dim intColCurrent As Integer, intRowCurrent As Integer
 
         'Ctrl+V時はCellのバリデートは実行なし
         Try
@@ -382,15 +382,15 @@ Partial Public Class frmControl
                 Exit Sub
             End If
 
-            intColCurrnt = DataGridView1.CurrentCellAddress.X
-            intRowCurrnt = DataGridView1.CurrentCellAddress.Y
+            intColCurrent = DataGridView1.CurrentCellAddress.X
+            intRowCurrent = DataGridView1.CurrentCellAddress.Y
             If blnDownCtrV = False Then
 
-                If intColCurrnt = -1 Or intRowCurrnt = -1 Then Exit Sub
+                If intColCurrent = -1 Or intRowCurrent = -1 Then Exit Sub
                 ' The step-type column is filled from the context menu, so it is not checked here.
-                If Not intColCurrnt = 3 Then  '3列目以外の場合の値のチェック
-                    intCol = intColCurrnt
-                    intRow = intRowCurrnt
+                If Not intColCurrent = 3 Then  '3列目以外の場合の値のチェック
+                    intCol = intColCurrent
+                    intRow = intRowCurrent
                     Call CellDataCheck(e.FormattedValue.ToString)
                 End If 'Column4_Edit
 
@@ -415,7 +415,7 @@ Partial Public Class frmControl
     ''' This runs on CellMouseUp. The local intCol and intRow hide the form fields, so the
     ''' CellDataCheck target is not touched.
     ''' </summary>
-    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, _
+    Private Sub DataGridView1_CellMouseUp(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) _
     Handles DataGridView1.CellMouseUp
         Dim intCol As Integer, intRow As Integer
@@ -525,14 +525,14 @@ Partial Public Class frmControl
                     ' Purely numeric text is never a valid step type.
                     DataGridCol3(intRow) = Nothing
                 Case 2
-                    ' Time is clamped to the limits as rounded by dbl_TIME_FORMAT, then stored in
+                    ' Time is clamped to the limits as rounded by str_TIME_FORMAT, then stored in
                     ' that format.
-                    If CDbl(strValue) < Double.Parse(Format(dbl_TIME_MIN, dbl_TIME_FORMAT)) Then
-                        DataGridCol2(intRow) = Format(dbl_TIME_MIN, dbl_TIME_FORMAT)
-                    ElseIf CDbl(strValue) > Double.Parse(Format(dbl_TIME_MAX, dbl_TIME_FORMAT)) Then
-                        DataGridCol2(intRow) = Format(dbl_TIME_MAX, dbl_TIME_FORMAT)
+                    If CDbl(strValue) < Double.Parse(Format(dbl_TIME_MIN, str_TIME_FORMAT)) Then
+                        DataGridCol2(intRow) = Format(dbl_TIME_MIN, str_TIME_FORMAT)
+                    ElseIf CDbl(strValue) > Double.Parse(Format(dbl_TIME_MAX, str_TIME_FORMAT)) Then
+                        DataGridCol2(intRow) = Format(dbl_TIME_MAX, str_TIME_FORMAT)
                     Else
-                        DataGridCol2(intRow) = Format(CDbl(strValue), dbl_TIME_FORMAT)
+                        DataGridCol2(intRow) = Format(CDbl(strValue), str_TIME_FORMAT)
                     End If
                 Case 0
                     Dim strFormat As String
@@ -697,7 +697,7 @@ Partial Public Class frmControl
         End If
     End Sub
 
-    Private Sub TabControl1_Selecting(sender As Object, e As TabControlCancelEventArgs) Handles tabControl.Selecting
+    Private Sub tabControl_Selecting(sender As Object, e As TabControlCancelEventArgs) Handles tabControl.Selecting
         '   ProgramComboBoxのT/NON時No Access Tab1
         If e.TabPageIndex = 0 AndAlso Not txtPrgLoop.Enabled Then
             e.Cancel = True

@@ -309,7 +309,7 @@ ErrHandler:
         End If
     End Sub
 
-    Private Sub DataGridView1_oll(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+    Private Sub DataGridView1_CellEnter_ShowRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
         ' Shows the current row one-based, to match what the row box accepts.
         txtScrollRow.Text = (DataGridView1.CurrentCellAddress.Y + 1).ToString
     End Sub

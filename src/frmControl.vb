@@ -147,7 +147,7 @@ Partial Public Class frmControl
 
     Public dbl_TIME_MAX As Double
     Public dbl_TIME_MIN As Double
-    Public dbl_TIME_FORMAT As String
+    Public str_TIME_FORMAT As String
 
     Private mlngHeight As Integer
     Private mlngWidth As Integer

@@ -84,7 +84,7 @@ Partial Public Class frmFunction
     End Sub
 
     'Function-Open処理----------------------------------------
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles btnFncOpen.Click
+    Private Sub btnFncOpen_Click(sender As System.Object, e As System.EventArgs) Handles btnFncOpen.Click
         Dim DialogOpen As OpenFileDialog = New OpenFileDialog
 
         Try
@@ -148,7 +148,6 @@ Partial Public Class frmFunction
                 strBuf = SR.ReadLine()
                 'Vendor Model
                 If strBuf.Contains("TORTENO") Then
-                    Dim aaa As String
                     ' A file loads only into a device of the same family: a ZX file needs a ZX
                     ' device and an HX file needs an HX device.
                     If (strBuf.Contains("ZX") AndAlso (frmMain.strDevice_Info.Contains("ZX"))) _
@@ -156,7 +155,7 @@ Partial Public Class frmFunction
 
                         'Total
                         While SR.Peek() >= 0
-                            aaa = SR.ReadLine
+                            SR.ReadLine()
                             ' Counts only the lines after the two header lines. This count must
                             ' equal arrayRcvFnc.Length exactly. For example, with 80 elements the
                             ' file must have 82 lines in total.

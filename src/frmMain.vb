@@ -400,7 +400,7 @@ Partial Public Class frmMain
 
 #Region "Time Management"
 
-    Private tmMagange As TimeManager
+    Private tmManage As TimeManager
 
 #End Region
 
@@ -651,7 +651,7 @@ Partial Public Class frmMain
         Timer.Enabled = True
 
         '-----各系内部変数の初期化---
-        tmMagange.lngMeas = 0
+        tmManage.lngMeas = 0
         mfLogData.blnInitDone = False
         pmPrgManage.pcProgramCtrl = ProgramCtrlNum.CTRL_NONE
         seStopEvent.blnStopEvent_Ena = False
@@ -1226,7 +1226,7 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
         ' A reply has come, so no reply is awaited any more.
-        tmMagange.lngTmo = 0
+        tmManage.lngTmo = 0
         receiveDone.Set()
     End Sub
 
@@ -1536,16 +1536,16 @@ Partial Public Class frmMain
     ''' Stops repainting during bulk changes to the grid.
     ''' </summary>
     Public Shared Sub BeginControlUpdate(ByVal control As Control)
-        Dim wParam As New HandleRef(control, control.Handle)
-        SendMessage(wParam, WM_SETREDRAW, IntPtr.Zero, IntPtr.Zero)
+        Dim hWnd As New HandleRef(control, control.Handle)
+        SendMessage(hWnd, WM_SETREDRAW, IntPtr.Zero, IntPtr.Zero)
     End Sub
 
     ''' <summary>
     ''' Repainting resumes, and Invalidate makes the control paint once with all changes.
     ''' </summary>
     Public Shared Sub EndControlUpdate(ByVal control As Control)
-        Dim wParam As New HandleRef(control, control.Handle)
-        SendMessage(wParam, WM_SETREDRAW, New IntPtr(1), IntPtr.Zero)
+        Dim hWnd As New HandleRef(control, control.Handle)
+        SendMessage(hWnd, WM_SETREDRAW, New IntPtr(1), IntPtr.Zero)
         control.Invalidate()
     End Sub
 
@@ -1737,14 +1737,14 @@ Partial Public Class frmMain
     ''' the series takes the link offline.
     ''' </summary>
     Private Sub GetTypeParam(ByRef psp As PowerSupplyProperty)
-        Dim bln As Boolean
+        Dim blnModelMatch As Boolean
         Dim dblMlt As Double = 0
         Dim dblVolt As Double = 0
         Dim dblCurr As Double = 0
         Dim intIndexNum As Integer = 0
         Dim intindexend As Integer = 0
 
-        bln = False
+        blnModelMatch = False
         'LAシリーズの設定に統合する
         If psp.strName.Contains("TORTENO,ZX") = True Then
             ' Contains is used, so a name with extra letters after a model code still matches that
@@ -1758,7 +1758,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 1
                 psp.dblOcp_min = 0.5
-                bln = True
+                blnModelMatch = True
             End If
             If psp.strName.Contains("TORTENO,ZX800L") = True OrElse psp.strName.Contains("TORTENO,ZX-S-800L") = True Then
                 dblVolt = 80
@@ -1769,7 +1769,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 1
                 psp.dblOcp_min = 1
-                bln = True
+                blnModelMatch = True
             End If
             If psp.strName.Contains("TORTENO,ZX1600L") = True OrElse psp.strName.Contains("TORTENO,ZX-S-1600L") = True Then
                 dblVolt = 80
@@ -1780,7 +1780,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 1
                 psp.dblOcp_min = 2
-                bln = True
+                blnModelMatch = True
             End If
 
             If psp.strName.Contains("TORTENO,ZX400M") = True OrElse psp.strName.Contains("TORTENO,ZX-S-400M") = True Then
@@ -1792,7 +1792,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 10
                 psp.dblOcp_min = 0.1
-                bln = True
+                blnModelMatch = True
             End If
             If psp.strName.Contains("TORTENO,ZX800M") OrElse psp.strName.Contains("TORTENO,ZX-S-800M") = True Then
                 dblVolt = 320
@@ -1803,7 +1803,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 10
                 psp.dblOcp_min = 0.2
-                bln = True
+                blnModelMatch = True
             End If
 
             If psp.strName.Contains("TORTENO,ZX1600M") OrElse psp.strName.Contains("TORTENO,ZX-S-1600M") = True Then
@@ -1815,7 +1815,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 10
                 psp.dblOcp_min = 0.4
-                bln = True
+                blnModelMatch = True
             End If
 
             If psp.strName.Contains("TORTENO,ZX400H") OrElse psp.strName.Contains("TORTENO,ZX-S-400H") = True Then
@@ -1827,7 +1827,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 10
                 psp.dblOcp_min = 0.1
-                bln = True
+                blnModelMatch = True
             End If
 
             If psp.strName.Contains("TORTENO,ZX800H") OrElse psp.strName.Contains("TORTENO,ZX-S-800H") = True Then
@@ -1839,7 +1839,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 10
                 psp.dblOcp_min = 0.2
-                bln = True
+                blnModelMatch = True
             End If
 
             If psp.strName.Contains("TORTENO,ZX1600H") OrElse psp.strName.Contains("TORTENO,ZX-S-1600H") = True Then
@@ -1852,7 +1852,7 @@ Partial Public Class frmMain
                 psp.intOcp_Digit = 1
                 psp.dblOvp_min = 10
                 psp.dblOcp_min = 0.4
-                bln = True
+                blnModelMatch = True
             End If
 
             ' The full reply is kept in strDevice_Info before strName is cut down.
@@ -1860,7 +1860,7 @@ Partial Public Class frmMain
 
             ' A model code that matches none of the blocks above has no rating. It goes on to the
             ' handling of a unit outside the series below.
-            If bln = True Then
+            If blnModelMatch = True Then
                 ' Keeps the text between the first and second comma: "A,B,C,D" becomes "B".
                 intIndexNum = psp.strName.IndexOf(",")
                 intindexend = psp.strName.IndexOf(",", intIndexNum + 1)
@@ -1923,7 +1923,7 @@ Partial Public Class frmMain
         End If
 
         '---非該当時(ZX以外)の処理---
-        If bln = False Then
+        If blnModelMatch = False Then
             ' APP_OFFLINE and receiveDone.Set let DataSend, ControlManager and InitialSequence
             ' leave their loops so the joins below can return. The log thread is aborted instead.
             intAppStat = AppStateNum.APP_OFFLINE
@@ -2124,10 +2124,10 @@ Line_800:
                         ' for ADDR (nominally 100 ms), 100 ticks for the rest (nominally 1 s).
                         If ssnStat = SendStateNum.WAIT_ACK_ADDR Then
                             blnRcvTimeOut = False
-                            tmMagange.lngTmo = TIM_TMO_ADDR
+                            tmManage.lngTmo = TIM_TMO_ADDR
                         Else
                             blnRcvTimeOut = False
-                            tmMagange.lngTmo = SW_MANU_SWEEP
+                            tmManage.lngTmo = SW_MANU_SWEEP
                         End If
 
                         ' The wait ends on the next receiveDone.Set. Timer_Tick sets it with
@@ -2356,7 +2356,7 @@ Line_800:
         Timer.Enabled = True
 
         '系管理変数の更新
-        tmMagange.lngMeas = 0
+        tmManage.lngMeas = 0
         pmPrgManage.pcProgramCtrl = ProgramCtrlNum.CTRL_NONE
         seStopEvent.blnStopEvent_Ena = False
         seStopEvent.blnVoltLower_Ena = False
@@ -3053,11 +3053,11 @@ Line_800:
         swMainTimer.Start()
 
         'タイムアウトの管理
-        If 0 < tmMagange.lngTmo Then
+        If 0 < tmManage.lngTmo Then
             ' lngTmo 0 means no reply is awaited. When it reaches 0, the timeout flag is raised
             ' and DataSend is woken.
-            tmMagange.lngTmo -= 1
-            If tmMagange.lngTmo <= 0 Then
+            tmManage.lngTmo -= 1
+            If tmManage.lngTmo <= 0 Then
                 blnRcvTimeOut = True
                 receiveDone.Set()
             End If
@@ -3173,11 +3173,11 @@ Line_800:
         End If
 
         ' The debug window is refreshed every 51 ticks, about 0.5 s.
-        If 50 < tmMagange.lngDebug Then 'ディバック時に出力時間をかせぐ為
-            tmMagange.lngDebug = 0
+        If 50 < tmManage.lngDebug Then 'ディバック時に出力時間をかせぐ為
+            tmManage.lngDebug = 0
             frmDebug.RenewalTextBox()
         Else
-            tmMagange.lngDebug += 1
+            tmManage.lngDebug += 1
         End If
 
         ' Duration of this tick, read back by TP06.
@@ -3655,7 +3655,7 @@ Line_800:
     ''' The manual opens through its file association. The App Paths keys are checked first, so a
     ''' missing reader gives a message instead of a failed start.
     ''' </summary>
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiManual.Click
+    Private Sub tsmiManual_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmiManual.Click
 
         Dim ST_Manual As New ProcessStartInfo()
         Dim PS_Manual As New Process()

@@ -6,7 +6,6 @@ Partial Public Class frmConfig
 
     Private Sub frmConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim isNewPortsAdded As Boolean = True
         Dim cntPorts As Integer = 0
 
         frmMain.GetConfig(cpConfig)
@@ -73,9 +72,7 @@ Partial Public Class frmConfig
                 txtSampSec.Enabled = False
                 Label33.Enabled = False
                 Label35.Enabled = False
-            ' isNewPortsAdded is always True here, so this branch is the case where file saving is
-            ' enabled.
-            Case Is = isNewPortsAdded
+            Case Is = True
                 chkFileSave.Checked = True
                 txtFilePath.Enabled = True
                 btnSelect.Enabled = True

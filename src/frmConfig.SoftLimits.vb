@@ -413,7 +413,6 @@ Partial Public Class frmConfig
                 ' Text outside the Integer range, such as "99999999999", fails TryParse and is
                 ' treated like non-numeric text.
                 If Integer.TryParse(txtSampSec.Text, inpSampSec) = True Then   '数値に変換可能な場合．ただし，inpSampSecは書き換わる
-                    inpSampSec = CInt(txtSampSec.Text)
                     ' Keeps the interval within 1 to TIM_MEAS_MAX seconds, e.g. "0" becomes "1"
                     ' and "70000" becomes "65535". The box text is rewritten to match hdnSampSec.
                     If inpSampSec < 1 Then

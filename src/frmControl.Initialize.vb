@@ -110,7 +110,6 @@ Partial Public Class frmControl
     End Sub
 
     Public Sub frmControlInitialize(ByVal psp As frmMain.PowerSupplyProperty)
-        Dim dblTemp As Double
 
         pspCtrl = psp
 
@@ -157,8 +156,7 @@ Partial Public Class frmControl
             btnSetDeltaR.Enabled = True
             lblDeltaRDis.Visible = False
         Else
-            ' dblTemp is never assigned, so the disabled box shows 0.
-            udDeltaR.Value = CDec(dblTemp)
+            udDeltaR.Value = 0D
             udDeltaR.Enabled = False
             btnSetDeltaR.Enabled = False
             lblDeltaRDis.Visible = True
@@ -449,9 +447,9 @@ Partial Public Class frmControl
 
                     ' Out-of-range entries are clamped to the soft limit, not rejected, e.g. a 30
                     ' V soft maximum turns 32 V into 30 V.
-                    If frmMain.SWLimit.dblSoftVoltMAX < CDec(udVolt.Value) Then
+                    If frmMain.SWLimit.dblSoftVoltMAX < udVolt.Value Then
                         pspCtrl.dblVolt = frmMain.SWLimit.dblSoftVoltMAX
-                    ElseIf frmMain.SWLimit.dblSoftVoltmin < pspCtrl.dblVolt_MAX AndAlso CDec(udVolt.Value) < frmMain.SWLimit.dblSoftVoltmin Then
+                    ElseIf frmMain.SWLimit.dblSoftVoltmin < pspCtrl.dblVolt_MAX AndAlso udVolt.Value < frmMain.SWLimit.dblSoftVoltmin Then
 
                         pspCtrl.dblVolt = frmMain.SWLimit.dblSoftVoltmin
                     Else
@@ -485,9 +483,8 @@ Partial Public Class frmControl
 
     Private Sub udVolt_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles udVolt.MouseWheel
 
-        Dim he As System.Windows.Forms.HandledMouseEventArgs = e
         ' The wheel event is swallowed so scrolling over the box cannot change the voltage.
-        he.Handled = True
+        DirectCast(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
 
     End Sub
 

@@ -166,13 +166,11 @@ Partial Public Class frmControl
         If (e.KeyCode = Keys.F2 Or e.KeyCode = Keys.Apps _
             Or e.KeyCode = Keys.Return) AndAlso _
             DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name = "Column4" Then
-            Dim loc As Point
             Dim rect As Rectangle = _
                 DataGridView1.GetCellDisplayRectangle _
                 (DataGridView1.CurrentCell.ColumnIndex, _
                     DataGridView1.CurrentCell.RowIndex, False)
-            loc = rect.Location
-            Dim p As New Point(loc.X - 1, rect.Location.Y + _
+            Dim p As New Point(rect.Location.X - 1, rect.Location.Y + _
                 rect.Size.Height - 1)
 
             Me.ContextMenuStrip1.Show(DataGridView1, p)
@@ -211,8 +209,7 @@ Partial Public Class frmControl
                     ' rows have 9 fields and one CRLF, so (9-5)/1 = 4. Or does not short-circuit,
                     ' but for one row it only divides doubles by zero, which gives NaN or infinity
                     ' rather than an exception.
-                    If (lngColCount - 5 = 0 And lngRowCount = 0) Or CDbl(lngColCount - 5) / CDbl(lngRowCount) = 4.0 Then
-                        Dim newCellValue As String = ""
+                    If (lngColCount - 5 = 0 And lngRowCount = 0) Or (lngColCount - 5) / lngRowCount = 4.0 Then
 
                         For intCount As Integer = 0 To UBound(aryData) Step 1
                             ' This drops the first character of every line, so a whole-row copy
@@ -220,9 +217,7 @@ Partial Public Class frmControl
                             aryData(intCount) = Mid(aryData(intCount), 2)
                         Next
 
-                        newCellValue = String.Join(vbCrLf, aryData)
-
-                        data = newCellValue
+                        data = String.Join(vbCrLf, aryData)
 
                     End If
                     'クリップボードに文字列を設定する
@@ -343,17 +338,14 @@ Partial Public Class frmControl
                     Dim lngColCount As Integer = UBound(aryhai)
                     lngColCount += 1
 
-                    If (lngColCount - 5 = 0 And lngRowCount = 0) Or CDbl(lngColCount - 5) / CDbl(lngRowCount) = 4.0 Then
+                    If (lngColCount - 5 = 0 And lngRowCount = 0) Or (lngColCount - 5) / lngRowCount = 4.0 Then
                         str = str.Trim
-                        Dim newCellValue As String = ""
 
                         For intCount As Integer = 0 To UBound(ary) Step 1
                             ary(intCount) = Mid(ary(intCount), 2)
                         Next
 
-                        newCellValue = String.Join(vbCrLf, ary)
-
-                        str = newCellValue
+                        str = String.Join(vbCrLf, ary)
 
                     End If
                     ' Empty text is not written back to the clipboard.

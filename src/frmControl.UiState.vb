@@ -77,7 +77,7 @@ ErrHandler:
             ' One part is read as seconds, two as minutes:seconds, three as hours:minutes:seconds;
             ' parts beyond the third are ignored. For example "90" becomes 000:01:30 and "1:75"
             ' becomes 000:02:15.
-            Dim strTime() As String = txtElapsedTime.Text.Split(CChar(":"))
+            Dim strTime() As String = txtElapsedTime.Text.Split(":"c)
             If strTime.Length = 1 Then
                 If strTime.Length = 0 Then
                     txtElapsedTime.Text = ""
@@ -86,7 +86,7 @@ ErrHandler:
                 End If
                 ' Blank text turns the elapsed-time stop off and leaves the box blank; Exit Try
                 ' skips the formatting and the time values below.
-                If CStr(strTime(0)) = "" Then
+                If strTime(0) = "" Then
                     txtElapsedTime.Text = ""
                     seCtrl.blnElapsedTime_Ena = False
                     txtElapsedTime.BackColor = SystemColors.Window

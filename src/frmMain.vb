@@ -615,7 +615,7 @@ Partial Public Class frmMain
         End Select
         ' A missing log folder falls back to the user's Documents folder.
         If System.IO.Directory.Exists(cpConfig.strFilePath) = False Then '★指定されたFilePathの確認
-            cpConfig.strFilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal).ToString() '★My Document Pathを取得
+            cpConfig.strFilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) '★My Document Pathを取得
         End If
 
         '---通信フレームワークの構築---
@@ -2030,7 +2030,6 @@ Partial Public Class frmMain
 
         Dim SendData As New SendReq
         Dim SendStr As String = ""
-        Dim blnTfr As Boolean
         Dim str As String
 
         Try
@@ -2044,7 +2043,7 @@ Line_800:
                 ' When the queue is empty it polls every 10 ms rather than blocking, so the
                 ' APP_OFFLINE test above is seen within about 10 ms.
                 If 0 < qSend.Count Then
-                    blnTfr = qSend.TryDequeue(SendData)
+                    qSend.TryDequeue(SendData)
                     ' Every command gets CR LF here. Callers always enqueue the bare command text.
                     str = SendData.Cmd & ControlChars.CrLf
                     ' ssnStat is shared with ControlManager, which leaves its loop when it sees
@@ -2940,8 +2939,6 @@ Line_800:
     ''' row in DateTime ticks.
     ''' </summary>
     Private Sub ProgramRun()
-        Dim mEnd As ProgramEndDelegate
-
         If lngpreDateTime <= DateTime.Now.Ticks Then
             ' Last row reached: either finish the program or begin the next loop at row 0.
             If pmPrgManage.intIndex = pmPrgManage.intIndexEnd - 1 Then
@@ -2960,8 +2957,7 @@ Line_800:
                         blnControl_Ena = False
                         ' This runs on the ControlManager thread, so the form-side finish is
                         ' marshalled to the UI thread.
-                        mEnd = New ProgramEndDelegate(AddressOf ProgramEndTofrmControl)
-                        Me.BeginInvoke(mEnd)
+                        Me.BeginInvoke(New ProgramEndDelegate(AddressOf ProgramEndTofrmControl))
                         Exit Sub
                     Else
                         pmPrgManage.lngLoop += 1
@@ -3856,9 +3852,7 @@ Line_800:
             .Title = "測定データを開く"
             .RestoreDirectory = True
 
-            Dim dr As DialogResult
-            dr = ofd.ShowDialog()
-            If dr = DialogResult.OK Then
+            If ofd.ShowDialog() = DialogResult.OK Then
                 Dim impObj As New frmImport '★開く時だけインスタンス生成
 
                 impObj.FilePath = ofd.FileName

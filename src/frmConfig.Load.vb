@@ -53,11 +53,11 @@ Partial Public Class frmConfig
         ' 0 selects the serial path and 1 the TCP/IP path. Any other value runs neither, so the
         ' enabled state stays as designed.
         Select Case cpConfig.intInterface
-            Case 0
+            Case frmMain.IF_RS232C
                 txtHostIp.Enabled = False
                 txtHostPort.Enabled = False
                 check_Serial()
-            Case 1
+            Case frmMain.IF_TCPIP
                 rbTcpip.Checked = True
                 rbSerial.Checked = False
                 check_TCPIP()

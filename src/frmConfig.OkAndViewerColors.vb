@@ -30,11 +30,11 @@ Partial Public Class frmConfig
         ' CONFIG DATA SET
         '===============================================================
         If rbSerial.Checked Then
-            cpConfig.intInterface = 0       ' USE SERIAL
-            My.Settings.Item("UseIF") = 0
+            cpConfig.intInterface = frmMain.IF_RS232C       ' USE SERIAL
+            My.Settings.Item("UseIF") = frmMain.IF_RS232C
         Else
-            cpConfig.intInterface = 1       ' USE TCPIP
-            My.Settings.Item("UseIF") = 1
+            cpConfig.intInterface = frmMain.IF_TCPIP       ' USE TCPIP
+            My.Settings.Item("UseIF") = frmMain.IF_TCPIP
         End If
 
         ' Only the live config gets the COM1 fallback. The stored ComName keeps the raw text,
@@ -80,8 +80,8 @@ Partial Public Class frmConfig
 
         If txtSoftVoltmin.Text = "" Then
             My.Settings.Item("SoftVoltminEna") = False
-            My.Settings.Item("SoftVoltmin") = 0.0
-            frmMain.SWLimit.dblSoftVoltmin = 0.0
+            My.Settings.Item("SoftVoltmin") = SW_LIMIT_MIN
+            frmMain.SWLimit.dblSoftVoltmin = SW_LIMIT_MIN
         Else
             My.Settings.Item("SoftVoltminEna") = True
             My.Settings.Item("SoftVoltmin") = CType(txtSoftVoltmin.Text, Double)  ' SoftVoltageMin
@@ -102,8 +102,8 @@ Partial Public Class frmConfig
 
         If txtSoftCurrmin.Text = "" Then
             My.Settings.Item("SoftCurrminEna") = False
-            My.Settings.Item("SoftCurrmin") = 0.0
-            frmMain.SWLimit.dblSoftCurrmin = 0.0
+            My.Settings.Item("SoftCurrmin") = SW_LIMIT_MIN
+            frmMain.SWLimit.dblSoftCurrmin = SW_LIMIT_MIN
         Else
             My.Settings.Item("SoftCurrminEna") = True
             My.Settings.Item("SoftCurrmin") = CType(txtSoftCurrmin.Text, Double)  ' SoftCurrentMin
@@ -224,14 +224,14 @@ Partial Public Class frmConfig
         frmControl.blnCheckCell = False
         ' The loop runs indices 0 to 1048575, which is 1,048,576 cells per column. The two loops
         ' make 2,097,152 CellDataCheck calls in all.
-        For i As Integer = 0 To 1048575
+        For i As Integer = 0 To frmMain.PRG_ROW_MAX
             ' intCol and intRow are set to the cell being passed before each call.
             frmControl.intCol = 0
             frmControl.intRow = i
             frmControl.CellDataCheck(frmControl.DataGridCol0(i))
         Next
 
-        For i As Integer = 0 To 1048575
+        For i As Integer = 0 To frmMain.PRG_ROW_MAX
             frmControl.intCol = 1
             frmControl.intRow = i
             frmControl.CellDataCheck(frmControl.DataGridCol1(i))
@@ -276,8 +276,8 @@ Partial Public Class frmConfig
     Private Sub btnDefault_Click(sender As System.Object, e As System.EventArgs) Handles btnDefault.Click
 
         ' Index 1 of the bitrate list is the default rate.
-        cmbBitrate.SelectedIndex = 1
-        cmbParity.SelectedIndex = 0
+        cmbBitrate.SelectedIndex = frmMain.COM_RATE9600
+        cmbParity.SelectedIndex = frmMain.COM_PARITY_NONE
 
         txtHostIp.Text = "192.168.0.1"
         txtHostPort.Text = "50001"

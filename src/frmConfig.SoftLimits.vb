@@ -202,7 +202,7 @@ Partial Public Class frmConfig
                     ' Zero is included, so "-5" and "0" both become "0.000". This clamp only
                     ' applies when no minimum is set.
                     If CDec(txtSoftVoltMAX.Text) <= 0 Then   '最大値が0未満の場合
-                        txtSoftVoltMAX.Text = (0R).ToString("F3")   '強制的にゼロにする
+                        txtSoftVoltMAX.Text = SW_LIMIT_MIN.ToString("F3")   '強制的にゼロにする
                     Else   '最大値が0以上の場合は通常の設定値
                         ' Normalises to three decimals, e.g. "5" becomes "5.000" and "12.3456"
                         ' becomes "12.346".
@@ -259,7 +259,7 @@ Partial Public Class frmConfig
                 If txtSoftVoltmin.Text = "" Then   'No Limit
                     txtSoftVoltmin.BackColor = Color.White   '黄色解除
                 ElseIf CDec(txtSoftVoltmin.Text) <= 0 Then
-                    txtSoftVoltmin.Text = (0R).ToString("F3")   '最小値が0未満の場合，強制的にゼロにする
+                    txtSoftVoltmin.Text = SW_LIMIT_MIN.ToString("F3")   '最小値が0未満の場合，強制的にゼロにする
                     txtSoftVoltmin.BackColor = Color.White   '黄色解除
                 ElseIf txtSoftVoltMAX.Text = "" Then   '最小値が入力されており，最大値が空の場合
                     ' With no maximum set, the minimum alone is capped at SW_LIMIT_MAX, e.g.
@@ -315,7 +315,7 @@ Partial Public Class frmConfig
                     txtSoftCurrMAX.BackColor = Color.White   '黄色解除
                 ElseIf txtSoftCurrmin.Text = "" Then   '最大値が入力されており，最小値が空の場合
                     If CDec(txtSoftCurrMAX.Text) <= 0 Then   '最大値が0未満の場合
-                        txtSoftCurrMAX.Text = (0R).ToString("F3")   '強制的にゼロにする
+                        txtSoftCurrMAX.Text = SW_LIMIT_MIN.ToString("F3")   '強制的にゼロにする
                     Else   '最大値が0以上の場合は通常の設定値
                         txtSoftCurrMAX.Text = CDec(txtSoftCurrMAX.Text).ToString("F3")   'フォーカスを外しても表示が最大になるように
                     End If
@@ -361,7 +361,7 @@ Partial Public Class frmConfig
                 If txtSoftCurrmin.Text = "" Then   'No Limit
                     txtSoftCurrmin.BackColor = Color.White   '黄色解除
                 ElseIf CDec(txtSoftCurrmin.Text) <= 0 Then
-                    txtSoftCurrmin.Text = (0R).ToString("F3")   '最小値が0未満の場合，強制的にゼロにする
+                    txtSoftCurrmin.Text = SW_LIMIT_MIN.ToString("F3")   '最小値が0未満の場合，強制的にゼロにする
                     txtSoftCurrmin.BackColor = Color.White   '黄色解除
                 ElseIf txtSoftCurrMAX.Text = "" Then   '最小値が入力されており，最大値が空の場合
                     If CDec(SW_LIMIT_MAX) <= CDec(txtSoftCurrmin.Text) Then
@@ -415,9 +415,9 @@ Partial Public Class frmConfig
                 If Integer.TryParse(txtSampSec.Text, inpSampSec) = True Then   '数値に変換可能な場合．ただし，inpSampSecは書き換わる
                     ' Keeps the interval within 1 to TIM_MEAS_MAX seconds, e.g. "0" becomes "1"
                     ' and "70000" becomes "65535". The box text is rewritten to match hdnSampSec.
-                    If inpSampSec < 1 Then
-                        txtSampSec.Text = (1).ToString   '1秒未満は1にする
-                        hdnSampSec = 1
+                    If inpSampSec < TIM_MEAS_LOW Then
+                        txtSampSec.Text = (TIM_MEAS_LOW).ToString   '1秒未満は1にする
+                        hdnSampSec = TIM_MEAS_LOW
                     ElseIf TIM_MEAS_MAX < inpSampSec Then
                         txtSampSec.Text = (TIM_MEAS_MAX).ToString   'TIM_MEAS_MAX秒を超えた場合はTIM_MEAS_MAXにする
                         hdnSampSec = TIM_MEAS_MAX

@@ -313,7 +313,7 @@ Partial Public Class frmControl
 
         ' The four column arrays are cleared for indices 0 to 1048575, so each must hold at least
         ' 1048576 entries.
-        For i = 0 To 1048575
+        For i = 0 To frmMain.PRG_ROW_MAX
             DataGridCol0(i) = Nothing
             DataGridCol1(i) = Nothing
             DataGridCol2(i) = Nothing
@@ -369,7 +369,7 @@ Partial Public Class frmControl
                     '出力一括は更新される
                     blnGlobalOutp = CheckBox1.Checked
 
-                    frmMain.SetOutput(1)
+                    frmMain.SetOutput(frmMain.OUT_ON)
                 End If
 
             End If
@@ -387,7 +387,7 @@ Partial Public Class frmControl
         ' OUT OFF asks no confirmation and runs in every application state.
         blnGlobalOutp = CheckBox1.Checked
 
-        frmMain.SetOutput(0)
+        frmMain.SetOutput(frmMain.OUT_OFF)
 
 
     End Sub

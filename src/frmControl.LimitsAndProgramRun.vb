@@ -346,8 +346,8 @@ Partial Public Class frmControl
                 ' The stored count is clamped to 0..9999. Non-numeric text leaves the previous
                 ' count stored and the box yellow.
                 pmCtrl.lngLoopEnd = txtPrgLoop.Text
-                If 9999 < CLng(txtPrgLoop.Text) Then
-                    pmCtrl.lngLoopEnd = 9999
+                If frmMain.PRG_LOOP_MAX < CLng(txtPrgLoop.Text) Then
+                    pmCtrl.lngLoopEnd = frmMain.PRG_LOOP_MAX
                 End If
                 If CLng(txtPrgLoop.Text) < 0 Then
                     pmCtrl.lngLoopEnd = 0
@@ -529,7 +529,7 @@ Partial Public Class frmControl
 
             '強制制御。シングルレンジャーOUTPUT OFF、マルチレンジャーDCR OUTPUT OFF
             blnGlobalOutp = False
-            frmMain.SetOutput(False)
+            frmMain.SetOutput(frmMain.OUT_OFF)
 
             'BMs復帰
             blnGlobalOutp = blnOutpChk
@@ -559,7 +559,7 @@ Partial Public Class frmControl
 
             '強制制御。シングルレンジャーOUTPUT OFF、マルチレンジャーDCR OUTPUT OFF
             blnGlobalOutp = False
-            frmMain.SetOutput(False)
+            frmMain.SetOutput(frmMain.OUT_OFF)
 
             'BMs復帰
             blnGlobalOutp = blnOutpChk
@@ -592,9 +592,9 @@ Partial Public Class frmControl
 
 
         If cmbPrgMode.SelectedIndex = 0 Then
-            ProgMode = 0
+            ProgMode = frmMain.MODE_CV
         Else
-            ProgMode = 1
+            ProgMode = frmMain.MODE_CC
         End If
 
         Check_Prog_End()
@@ -610,13 +610,13 @@ Partial Public Class frmControl
                 ' In constant-current mode an empty voltage cell is charted at the rated maximum
                 ' voltage, not parsed. Any other non-numeric cell makes Double.Parse throw, and it
                 ' is not caught here.
-                If ProgMode = 1 And DataGridCol0(i) = vbNullString Then '電流一定モードのための空欄対応。後ほど使用しない項目へ反映
+                If ProgMode = frmMain.MODE_CC And DataGridCol0(i) = vbNullString Then '電流一定モードのための空欄対応。後ほど使用しない項目へ反映
                     arrayDGVolt(i) = pspCtrl.dblVolt_MAX
                 Else
                     arrayDGVolt(i) = Double.Parse(DataGridCol0(i))
                 End If
 
-                If ProgMode = 0 And DataGridCol1(i) = vbNullString Then '電圧一定モードのための空欄対応。後ほど使用しない項目へ反映
+                If ProgMode = frmMain.MODE_CV And DataGridCol1(i) = vbNullString Then '電圧一定モードのための空欄対応。後ほど使用しない項目へ反映
                     arrayDGAmp(i) = pspCtrl.dblCurr_MAX
                 Else
                     arrayDGAmp(i) = Double.Parse(DataGridCol1(i))
@@ -674,7 +674,7 @@ Partial Public Class frmControl
         Do
 
             Select Case ProgMode
-                Case 0 '電圧一定モード
+                Case frmMain.MODE_CV '電圧一定モード
                     If DataGridCol0(intRowFirst) = vbNullString Then
                         int0 = 1
                     End If
@@ -687,7 +687,7 @@ Partial Public Class frmControl
                         int3 = 1
                     End If
 
-                Case 1 '電流一定モード
+                Case frmMain.MODE_CC '電流一定モード
                     If DataGridCol1(intRowFirst) = vbNullString Then
                         int0 = 1
                     End If
@@ -713,8 +713,8 @@ Partial Public Class frmControl
                 intRowFirst += 1
                 ' 1048576 is the grid's RowCount, so the scan cannot step past the last virtual
                 ' row.
-                If intRowFirst = 1048576 Then
-                    intRowFirst = 1048576
+                If intRowFirst = frmMain.PRG_ROW_SHOW_MAX Then
+                    intRowFirst = frmMain.PRG_ROW_SHOW_MAX
                     intProgEnd += 1
                     Exit Do
                 Else
@@ -752,7 +752,7 @@ Partial Public Class frmControl
         '列数と行数を設定する
         DataGridView1.VirtualMode = True
         DataGridView1.ColumnCount = 4
-        DataGridView1.RowCount = 1048576
+        DataGridView1.RowCount = frmMain.PRG_ROW_SHOW_MAX
         DataGridView1.RowHeadersWidth = 76
 
 

@@ -229,10 +229,10 @@ Partial Public Class frmControl
 
                     ' The four arrays must each hold at least 1048576 entries. A shorter array
                     ' makes Clear throw, and the Catch below swallows that.
-                    Array.Clear(DataGridCol0, 0, 1048576)
-                    Array.Clear(DataGridCol1, 0, 1048576)
-                    Array.Clear(DataGridCol2, 0, 1048576)
-                    Array.Clear(DataGridCol3, 0, 1048576)
+                    Array.Clear(DataGridCol0, 0, frmMain.PRG_ROW_SHOW_MAX)
+                    Array.Clear(DataGridCol1, 0, frmMain.PRG_ROW_SHOW_MAX)
+                    Array.Clear(DataGridCol2, 0, frmMain.PRG_ROW_SHOW_MAX)
+                    Array.Clear(DataGridCol3, 0, frmMain.PRG_ROW_SHOW_MAX)
 
                 Else
 
@@ -285,7 +285,7 @@ Partial Public Class frmControl
                 Dim ary2() As String = Split(ary(i), vbTab)
                 For j As Integer = 0 To UBound(ary2)
                     ' Fields past column 3 or row 1048575 are dropped, not wrapped.
-                    If intColCurrent + j < 4 And intRowCurrent + i < 1048576 Then
+                    If intColCurrent + j < 4 And intRowCurrent + i < frmMain.PRG_ROW_SHOW_MAX Then
                         ' CellDataCheck reads its target cell from these form fields, so they must
                         ' be set before each call.
                         intCol = intColCurrent + j
@@ -606,8 +606,8 @@ Partial Public Class frmControl
         pmCtrl.intMode = cmbPrgMode.SelectedIndex
 
         Dim intCount As Integer
-        For intCount = 0 To 1048575  '行数取得
-            If pmCtrl.intMode = 0 Then
+        For intCount = 0 To frmMain.PRG_ROW_MAX  '行数取得
+            If pmCtrl.intMode = frmMain.MODE_CV Then
                 If DataGridCol0(intCount) = vbNullString Then
                     Exit For
                 ElseIf DataGridCol2(intCount) = vbNullString Then
@@ -615,7 +615,7 @@ Partial Public Class frmControl
                 ElseIf DataGridCol3(intCount) = vbNullString Then
                     Exit For
                 End If
-            ElseIf pmCtrl.intMode = 1 Then
+            ElseIf pmCtrl.intMode = frmMain.MODE_CC Then
                 If DataGridCol1(intCount) = vbNullString Then
                     Exit For
                 ElseIf DataGridCol2(intCount) = vbNullString Then
@@ -628,12 +628,12 @@ Partial Public Class frmControl
 
             ' The column not set by the mode defaults to the hardware max. In VB an empty string
             ' also equals Nothing here.
-            If pmCtrl.intMode = 1 And DataGridCol0(intCount) = Nothing Then
+            If pmCtrl.intMode = frmMain.MODE_CC And DataGridCol0(intCount) = Nothing Then
                 prCtrl(intCount).dblVolt = pspCtrl.dblVolt_MAX
             Else
                 prCtrl(intCount).dblVolt = CDbl(DataGridCol0(intCount))
             End If
-            If pmCtrl.intMode = 0 And DataGridCol1(intCount) = Nothing Then
+            If pmCtrl.intMode = frmMain.MODE_CV And DataGridCol1(intCount) = Nothing Then
                 prCtrl(intCount).dblCurr = pspCtrl.dblCurr_MAX
             Else
                 prCtrl(intCount).dblCurr = CDbl(DataGridCol1(intCount))
@@ -641,16 +641,16 @@ Partial Public Class frmControl
 
             prCtrl(intCount).dblTime = CDbl(DataGridCol2(intCount))
 
-            ' IndexOf accepts any text containing a type name. Unknown text falls back to 1, the
+            ' IndexOf accepts any text containing a type name. Unknown text falls back to PRG_STEP, the
             ' same as the first type.
             If DataGridCol3(intCount).IndexOf("ステップ") > -1 Then
-                prCtrl(intCount).intCtrl = 1
+                prCtrl(intCount).intCtrl = frmMain.PRG_STEP
             ElseIf DataGridCol3(intCount).IndexOf("スイープ") > -1 Then
-                prCtrl(intCount).intCtrl = 2
+                prCtrl(intCount).intCtrl = frmMain.PRG_SWEEP
             ElseIf DataGridCol3(intCount).IndexOf("OUT OFF") > -1 Then
-                prCtrl(intCount).intCtrl = 0
+                prCtrl(intCount).intCtrl = frmMain.PRG_OFF
             Else
-                prCtrl(intCount).intCtrl = 1
+                prCtrl(intCount).intCtrl = frmMain.PRG_STEP
             End If
 
         Next intCount

@@ -34,8 +34,8 @@ ErrHandler:
             ' The raw value is stored first and then replaced if it is outside 0 to 9999. The box
             ' is rewritten with the clamped value.
             pmCtrl.lngLoopEnd = CLng(txtPrgLoop.Text)
-            If 9999 < CLng(txtPrgLoop.Text) Then
-                pmCtrl.lngLoopEnd = 9999
+            If frmMain.PRG_LOOP_MAX < CLng(txtPrgLoop.Text) Then
+                pmCtrl.lngLoopEnd = frmMain.PRG_LOOP_MAX
             End If
             If CLng(txtPrgLoop.Text) < 0 Then
                 pmCtrl.lngLoopEnd = 0
@@ -289,8 +289,8 @@ ErrHandler:
                 ' row past the end of the grid throws, and the catch moves to row 1.
                 If CInt(txtScrollRow.Text) < 1 Then
                     txtScrollRow.Text = "1"
-                ElseIf 1048576 < CInt(txtScrollRow.Text) Then
-                    txtScrollRow.Text = 1048576.ToString
+                ElseIf frmMain.PRG_ROW_SHOW_MAX < CInt(txtScrollRow.Text) Then
+                    txtScrollRow.Text = frmMain.PRG_ROW_SHOW_MAX.ToString
                 End If
                 DataGridView1.CurrentCell = DataGridView1.Item(DataGridView1.CurrentCellAddress.X, CInt(txtScrollRow.Text) - 1)
                 DataGridView1.FirstDisplayedScrollingRowIndex = CInt(txtScrollRow.Text) - 1

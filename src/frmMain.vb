@@ -35,12 +35,11 @@ Partial Public Class frmMain
     ''' Timer ticks at 10 ms: the reply timeout for an ADDR command, nominally 100 ms.
     ''' </summary>
     Public Const TIM_TMO_ADDR As Integer = 10
-    Public Const TIM_TMO As Integer = 100
-    Public Const TIM_MEAS_FILE As Long = 1000
     ''' <summary>
     ''' Used as the reply timeout for every other command: 100 ticks, nominally 1 s.
     ''' </summary>
-    Public Const SW_MANU_SWEEP As Long = 100
+    Public Const TIM_TMO As Integer = 100
+    Public Const TIM_MEAS_FILE As Long = 1000
     Public Const OUT_OFF As Integer = 0
     Public Const OUT_ON As Integer = 1
     Public Const MODE_CV As Integer = 0
@@ -1051,7 +1050,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ConnectCallback(ByVal ar As IAsyncResult)
         If sockClient.Connected Then
-            sockClient.BeginReceive(soClientRcv.bytBuff, 0, 1024, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
+            sockClient.BeginReceive(soClientRcv.bytBuff, 0, StateObject.buffsize, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
         End If
     End Sub
 
@@ -1070,7 +1069,7 @@ Partial Public Class frmMain
             Dim intCount As Integer = 0
             Dim str As String = sbRcvData.SetData(Encoding.ASCII.GetString(soClientRcv.bytBuff, 0, intCnt))
             If str = ControlChars.NullChar Then
-                sockClient.BeginReceive(soClientRcv.bytBuff, 0, 1024, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
+                sockClient.BeginReceive(soClientRcv.bytBuff, 0, StateObject.buffsize, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
                 Exit Sub
             End If
             If 0 < sbRcvData.Length() Then
@@ -1096,10 +1095,10 @@ Partial Public Class frmMain
                     intCount = intCount + 1
                 Loop
                 soClientRcv.sb.Length = 0
-                sockClient.BeginReceive(soClientRcv.bytBuff, 0, 1024, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
+                sockClient.BeginReceive(soClientRcv.bytBuff, 0, StateObject.buffsize, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
             Else
                 soClientRcv.sb.Length = 0
-                sockClient.BeginReceive(soClientRcv.bytBuff, 0, 1024, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
+                sockClient.BeginReceive(soClientRcv.bytBuff, 0, StateObject.buffsize, SocketFlags.None, AddressOf ReceiveCallback, sockClient)
                 Me.BeginInvoke(mAnalyze, New Object() {str})
             End If
         Catch ex As Exception
@@ -2126,7 +2125,7 @@ Line_800:
                             tmManage.lngTmo = TIM_TMO_ADDR
                         Else
                             blnRcvTimeOut = False
-                            tmManage.lngTmo = SW_MANU_SWEEP
+                            tmManage.lngTmo = TIM_TMO
                         End If
 
                         ' The wait ends on the next receiveDone.Set. Timer_Tick sets it with
@@ -2181,7 +2180,7 @@ Line_800:
     End Sub
 
     Private Sub cmbAddr_Access()
-        pspPS(intDevAddr).intOutput = 0
+        pspPS(intDevAddr).intOutput = OUT_OFF
         blnControl_Ena = True
         seStopEvent.blnStopEvent_Ena = False
         mfLogData.blnMeasFileEna = False
@@ -2509,7 +2508,7 @@ Line_800:
                     ' blnGlobalOutp is cleared around SetOutput so only the current address gets
                     ' "OUTP OFF". It is then restored so the user's setting is kept.
                     frmControl.blnGlobalOutp = False
-                    SetOutput(0)
+                    SetOutput(OUT_OFF)
                     frmControl.blnGlobalOutp = blnGThold
 
                     '制御のCBを有効にする
@@ -2539,7 +2538,7 @@ Line_800:
                     'GlobalOutpを解除すると、他の状態遷移に関連する変数が更新できないバグ　Flag保存の後、アクセス後値を戻す処理を追加
                     Dim blnGThold As Boolean = frmControl.blnGlobalOutp
                     frmControl.blnGlobalOutp = False
-                    SetOutput(0)
+                    SetOutput(OUT_OFF)
                     frmControl.blnGlobalOutp = blnGThold
 
                     '制御のCBを有効にする
@@ -2576,7 +2575,7 @@ Line_800:
                         'GlobalOutpを解除すると、他の状態遷移に関連する変数が更新できないバグ　Flag保存の後、アクセス後値を戻す処理を追加
                         Dim blnGThold As Boolean = frmControl.blnGlobalOutp
                         frmControl.blnGlobalOutp = False
-                        SetOutput(0)
+                        SetOutput(OUT_OFF)
                         frmControl.blnGlobalOutp = blnGThold
 
                         '制御のCBを有効にする
@@ -2604,7 +2603,7 @@ Line_800:
                     'GlobalOutpを解除すると、他の状態遷移に関連する変数が更新できないバグ　Flag保存の後、アクセス後値を戻す処理を追加
                     Dim blnGThold As Boolean = frmControl.blnGlobalOutp
                     frmControl.blnGlobalOutp = False
-                    SetOutput(0)
+                    SetOutput(OUT_OFF)
                     frmControl.blnGlobalOutp = blnGThold
 
                     '制御のCBを有効にする
@@ -2877,7 +2876,7 @@ Line_800:
         swProgram.Stop()
         If prPrgData(pmPrgManage.intIndex).intCtrl = PRG_SWEEP Then
             If pspPS(intDevAddr).blnSlew_Ena Then
-                If pmPrgManage.intMode = 0 Then
+                If pmPrgManage.intMode = MODE_CV Then
                     EnqueSend("VOLT " & pspPS(intDevAddr).dblMeasVolt.ToString("F" & pspPS(intDevAddr).intVolt_Digit.ToString), SendStateNum.WAIT_ACK)
                     pspPS(intDevAddr).dblVolt = pspPS(intDevAddr).dblMeasVolt
                 Else
@@ -2896,7 +2895,7 @@ Line_800:
         swProgram.Reset()
         If prPrgData(pmPrgManage.intIndex).intCtrl = PRG_SWEEP Then
             If pspPS(intDevAddr).blnSlew_Ena Then
-                If pmPrgManage.intMode = 0 Then
+                If pmPrgManage.intMode = MODE_CV Then
                     EnqueSend("OUTP:MODE 0", SendStateNum.WAIT_ACK)
                     EnqueSend("VOLT " & pspPS(intDevAddr).dblMeasVolt.ToString("F" & pspPS(intDevAddr).intVolt_Digit.ToString), SendStateNum.WAIT_ACK)
                     pspPS(intDevAddr).dblVolt = pspPS(intDevAddr).dblMeasVolt
@@ -3027,7 +3026,7 @@ Line_800:
         swProgram.Reset()
         If prPrgData(pmPrgManage.intIndex).intCtrl = PRG_SWEEP Then
             If pspPS(intDevAddr).blnSlew_Ena Then
-                If pmPrgManage.intMode = 0 Then
+                If pmPrgManage.intMode = MODE_CV Then
                     EnqueSend("OUTP:MODE 0", SendStateNum.WAIT_ACK)
                 Else
                     EnqueSend("OUTP:MODE 1", SendStateNum.WAIT_ACK)

@@ -59,8 +59,7 @@ Public Class CMyMMFile
             ' VB array bounds are upper indexes, so the buffer holds size - _new_line bytes and
             ' the trailing newline bytes are dropped. For example, with size 10 and _new_line 2,
             ' bytes 0 to 7 are kept.
-            Dim lenTmp = size - (_new_line + 1)
-            Dim BufTmp(lenTmp) As Byte
+            Dim BufTmp(size - (_new_line + 1)) As Byte
 
             For i As Integer = 0 To size - (1 + _new_line)
                 BufTmp(i) = mma.ReadByte(i)
@@ -75,8 +74,7 @@ Public Class CMyMMFile
         If size <= 2 Then Return ""
 
         Using mma = _mmf.CreateViewAccessor(start, size, MemoryMappedFileAccess.Read)
-            Dim lenTmp = size - (_new_line + 1)
-            Dim BufTmp(lenTmp) As Byte
+            Dim BufTmp(size - (_new_line + 1)) As Byte
 
             For i As Integer = 0 To size - (1 + _new_line)
                 BufTmp(i) = mma.ReadByte(i)

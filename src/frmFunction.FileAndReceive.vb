@@ -523,8 +523,8 @@ Partial Public Class frmFunction
             data = "1"
         End If
 
-        arrayRcvFnc(1) = Integer.Parse(data)
-        CmbSystSink.SelectedIndex = arrayRcvFnc(1)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_SINK) = Integer.Parse(data)
+        CmbSystSink.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_SINK)
 
     End Sub
     '0=CV 優先（高速）
@@ -536,10 +536,10 @@ Partial Public Class frmFunction
     '6=CC 優先（低速）
     '7=CC ｽﾙｰﾚｰﾄ
     Public Sub Rcv_Outp_Mode(data As String)
-        arrayRcvFnc(2) = Integer.Parse(data)
+        arrayRcvFnc(frmMain.SendStateNum.OUTP_MODE) = Integer.Parse(data)
 
         If LblOutpMode.Visible Then
-            Select Case arrayRcvFnc(2)
+            Select Case arrayRcvFnc(frmMain.SendStateNum.OUTP_MODE)
                 Case 0
                     LblOutpMode.Text = "0＝CV 優先（高速）"
                 Case 1
@@ -559,7 +559,7 @@ Partial Public Class frmFunction
             End Select
         End If
 
-        CmbOutpMode.SelectedIndex = arrayRcvFnc(2)
+        CmbOutpMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.OUTP_MODE)
 
     End Sub
     Public Sub Rcv_Volt_Slew_Ris(data As String)
@@ -568,41 +568,41 @@ Partial Public Class frmFunction
         ' throws OverflowException beyond the Int32 range.
         Dim splitVolt() As String = data.Split("."c)
         intVolt_Digit = 0
-        arrayRcvFnc(3) = Convert.ToInt32(Decimal.Parse(data) * 1000)
+        arrayRcvFnc(frmMain.SendStateNum.VOLT_SLEW_RIS) = Convert.ToInt32(Decimal.Parse(data) * 1000)
 
         If splitVolt.Length > 1 Then
             intVolt_Digit = splitVolt(1).Length
         End If
 
-        TxtVoltSlewRis.Text = (CDec(arrayRcvFnc(3)) / 1000).ToString("F" & intVolt_Digit.ToString)
+        TxtVoltSlewRis.Text = (CDec(arrayRcvFnc(frmMain.SendStateNum.VOLT_SLEW_RIS)) / 1000).ToString("F" & intVolt_Digit.ToString)
 
     End Sub
     Public Sub Rcv_Volt_Slew_Fall(data As String)
-        arrayRcvFnc(4) = Convert.ToInt32(Decimal.Parse(data) * 1000)
+        arrayRcvFnc(frmMain.SendStateNum.VOLT_SLEW_FALL) = Convert.ToInt32(Decimal.Parse(data) * 1000)
 
         ' Uses the digit count set by Rcv_Volt_Slew_Ris, so the rise response must be handled
         ' before the fall response.
-        TxtVoltSlewFall.Text = (CDec(arrayRcvFnc(4)) / 1000).ToString("F" & intVolt_Digit.ToString)
+        TxtVoltSlewFall.Text = (CDec(arrayRcvFnc(frmMain.SendStateNum.VOLT_SLEW_FALL)) / 1000).ToString("F" & intVolt_Digit.ToString)
     End Sub
     Public Sub Rcv_Curr_Slew_Ris(data As String)
 
         Dim splitCurr() As String = data.Split("."c)
         intCurr_Digit = 0
-        arrayRcvFnc(5) = Convert.ToInt32(Decimal.Parse(data) * 1000)
+        arrayRcvFnc(frmMain.SendStateNum.CURR_SLEW_RIS) = Convert.ToInt32(Decimal.Parse(data) * 1000)
 
         If splitCurr.Length > 1 Then
             intCurr_Digit = splitCurr(1).Length
         End If
 
-        TxtCurrSlewRis.Text = (CDec(arrayRcvFnc(5)) / 1000).ToString("F" & intCurr_Digit.ToString)
+        TxtCurrSlewRis.Text = (CDec(arrayRcvFnc(frmMain.SendStateNum.CURR_SLEW_RIS)) / 1000).ToString("F" & intCurr_Digit.ToString)
 
     End Sub
     Public Sub Rcv_Curr_Slew_Fall(data As String)
-        arrayRcvFnc(6) = Convert.ToInt32(Decimal.Parse(data) * 1000)
+        arrayRcvFnc(frmMain.SendStateNum.CURR_SLEW_FALL) = Convert.ToInt32(Decimal.Parse(data) * 1000)
 
         ' Uses the digit count set by Rcv_Curr_Slew_Ris, so the rise response must be handled
         ' first.
-        TxtCurrSlewFall.Text = (CDec(arrayRcvFnc(6)) / 1000).ToString("F" & intCurr_Digit.ToString)
+        TxtCurrSlewFall.Text = (CDec(arrayRcvFnc(frmMain.SendStateNum.CURR_SLEW_FALL)) / 1000).ToString("F" & intCurr_Digit.ToString)
 
     End Sub
 
@@ -612,24 +612,24 @@ Partial Public Class frmFunction
         If data.Contains("s") Then
             ' Assumes the "s" is the last character. For example, "1.5s" becomes "1.5" and stores
             ' 1500. intDelayTime_Digit is not changed here.
-            arrayRcvFnc(8) = Convert.ToInt32(Decimal.Parse(data.Substring(0, data.Length - 1)) * 1000)
+            arrayRcvFnc(frmMain.SendStateNum.OUTP_DEL_ON) = Convert.ToInt32(Decimal.Parse(data.Substring(0, data.Length - 1)) * 1000)
         Else
-            arrayRcvFnc(8) = Convert.ToInt32(Decimal.Parse(data) * 1000)
+            arrayRcvFnc(frmMain.SendStateNum.OUTP_DEL_ON) = Convert.ToInt32(Decimal.Parse(data) * 1000)
         End If
 
-        TxtOutpDelOn.Text = (CDec(arrayRcvFnc(8)) / 1000).ToString("F" & intDelayTime_Digit.ToString)
+        TxtOutpDelOn.Text = (CDec(arrayRcvFnc(frmMain.SendStateNum.OUTP_DEL_ON)) / 1000).ToString("F" & intDelayTime_Digit.ToString)
 
     End Sub
     Public Sub Outp_Del_Off(data As String)
         'sに対応する
         If data.Contains("s") Then
-            arrayRcvFnc(9) = Convert.ToInt32(Decimal.Parse(data.Substring(0, data.Length - 1)) * 1000)
+            arrayRcvFnc(frmMain.SendStateNum.OUTP_DEL_OFF) = Convert.ToInt32(Decimal.Parse(data.Substring(0, data.Length - 1)) * 1000)
         Else
-            arrayRcvFnc(9) = Convert.ToInt32(Decimal.Parse(data) * 1000)
+            arrayRcvFnc(frmMain.SendStateNum.OUTP_DEL_OFF) = Convert.ToInt32(Decimal.Parse(data) * 1000)
         End If
 
 
-        TxtOutpDelOff.Text = (CDec(arrayRcvFnc(9)) / 1000).ToString("F" & intDelayTime_Digit.ToString)
+        TxtOutpDelOff.Text = (CDec(arrayRcvFnc(frmMain.SendStateNum.OUTP_DEL_OFF)) / 1000).ToString("F" & intDelayTime_Digit.ToString)
 
     End Sub
     Public Sub Syst_Trip_Mode(data As String)
@@ -637,8 +637,8 @@ Partial Public Class frmFunction
         '1=入力パワーリレーTRIP（重故障のみ）
         '2=入力パワーリレーTRIP（重故障及びOVP、OCP）
         If CmbSystTripMode.Visible Then
-            arrayRcvFnc(10) = Integer.Parse(data)
-            CmbSystTripMode.SelectedIndex = arrayRcvFnc(10)
+            arrayRcvFnc(frmMain.SendStateNum.SYST_TRIP_MODE) = Integer.Parse(data)
+            CmbSystTripMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_TRIP_MODE)
         Else
             ' Replies other than "0", "1" and "2" leave the label unchanged, but the value is
             ' still parsed below.
@@ -650,7 +650,7 @@ Partial Public Class frmFunction
                 Case "2"
                     LblSystTripMode.Text = "2＝入力ﾊﾟﾜｰﾘﾚｰTRIP（重故障及びOVP、OCP）"
             End Select
-            arrayRcvFnc(10) = Integer.Parse(data)
+            arrayRcvFnc(frmMain.SendStateNum.SYST_TRIP_MODE) = Integer.Parse(data)
         End If
 
     End Sub
@@ -658,21 +658,21 @@ Partial Public Class frmFunction
         '0=金型
         '1=HMI
 
-        arrayRcvFnc(11) = Integer.Parse(data)
-        CmbOutpExtMode.SelectedIndex = arrayRcvFnc(11)
+        arrayRcvFnc(frmMain.SendStateNum.OUTP_EXT_MODE) = Integer.Parse(data)
+        CmbOutpExtMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.OUTP_EXT_MODE)
     End Sub
     Public Sub Meas_Mvav(data As String)
 
         '0=OFF(サンプル)
         '1=ON(移動平均)
-        arrayRcvFnc(12) = Integer.Parse(data)
-        CmbMeasMvav.SelectedIndex = arrayRcvFnc(12)
+        arrayRcvFnc(frmMain.SendStateNum.MEAS_MVAV) = Integer.Parse(data)
+        CmbMeasMvav.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.MEAS_MVAV)
     End Sub
     Public Sub Meas_Corr_Mode(data As String)
         '0=OFF
         '1=ON
-        arrayRcvFnc(13) = Integer.Parse(data)
-        CmbMeasCorrMode.SelectedIndex = arrayRcvFnc(13)
+        arrayRcvFnc(frmMain.SendStateNum.MEAS_CORR_MODE) = Integer.Parse(data)
+        CmbMeasCorrMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.MEAS_CORR_MODE)
     End Sub
     Public Sub Syst_Fan(data As String)
         'SYST:FAN [<ファン速度>] 他
@@ -681,34 +681,34 @@ Partial Public Class frmFunction
         '1 又は ON ：常に高速で運転
         'Response = OFF or ON
         Select Case data
-            ' Any other reply leaves arrayRcvFnc(14) at its previous value.
+            ' Any other reply leaves arrayRcvFnc(frmMain.SendStateNum.SYST_FAN) at its previous value.
             Case "OFF"
-                arrayRcvFnc(14) = 0
+                arrayRcvFnc(frmMain.SendStateNum.SYST_FAN) = 0
             Case "ON"
-                arrayRcvFnc(14) = 1
+                arrayRcvFnc(frmMain.SendStateNum.SYST_FAN) = 1
         End Select
-        CmbSystFan.SelectedIndex = arrayRcvFnc(14)
+        CmbSystFan.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_FAN)
 
     End Sub
     Public Sub Syst_Pres_Mode(data As String)
-        arrayRcvFnc(50) = Integer.Parse(data)
-        CmbSystPresMode.SelectedIndex = arrayRcvFnc(50)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_PRES_MODE) = Integer.Parse(data)
+        CmbSystPresMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_PRES_MODE)
     End Sub
     Public Sub Outp_Hot(data As String)
-        arrayRcvFnc(51) = Integer.Parse(data)
-        CmbOutpHot.SelectedIndex = arrayRcvFnc(51)
+        arrayRcvFnc(frmMain.SendStateNum.OUTP_HOT) = Integer.Parse(data)
+        CmbOutpHot.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.OUTP_HOT)
     End Sub
     Public Sub Syst_Mon_Mode(data As String)
-        arrayRcvFnc(52) = Integer.Parse(data)
-        CmbSystMonMode.SelectedIndex = arrayRcvFnc(52)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_MON_MODE) = Integer.Parse(data)
+        CmbSystMonMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_MON_MODE)
     End Sub
     Public Sub Syst_Keyl_Mode(data As String)
-        arrayRcvFnc(53) = Integer.Parse(data)
-        CmbSystKeylMode.SelectedIndex = arrayRcvFnc(53)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_KEYL_MODE) = Integer.Parse(data)
+        CmbSystKeylMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_KEYL_MODE)
     End Sub
     Public Sub Mem_Rec_Mode(data As String)
-        arrayRcvFnc(54) = Integer.Parse(data)
-        CmbMemRecMode.SelectedIndex = arrayRcvFnc(54)
+        arrayRcvFnc(frmMain.SendStateNum.MEM_REC_MODE) = Integer.Parse(data)
+        CmbMemRecMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.MEM_REC_MODE)
     End Sub
 
     Public Sub Syst_Comm_Ser_Baud(data As String)
@@ -729,7 +729,7 @@ Partial Public Class frmFunction
         End Select
         ' An unmatched reply is parsed as it stands. For example, "1" stays 1, and a non-numeric
         ' reply throws FormatException.
-        arrayRcvFnc(61) = Integer.Parse(data)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_COMM_SER_BAUD) = Integer.Parse(data)
     End Sub
     Public Sub Syst_Comm_Ser_Par(data As String)
         'シリアル Parity
@@ -748,7 +748,7 @@ Partial Public Class frmFunction
                 LblSystCommSerPar.Text = "2＝EVEN(偶数)"
         End Select
         ' An unmatched reply is parsed as it stands; a non-numeric reply throws FormatException.
-        arrayRcvFnc(62) = Integer.Parse(data)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_COMM_SER_PAR) = Integer.Parse(data)
 
         If frmMain.strDevice_Info.Contains("TORTENO,ZX") AndAlso frmMain.blnFOption_Ena = False Then
             blnFncRcvEnd = True
@@ -762,14 +762,14 @@ Partial Public Class frmFunction
     Public Sub Syst_Cont_Volt_Mode(data As String)
         '0=VCONT
         '1=ICONT
-        arrayRcvFnc(70) = Integer.Parse(data)
-        CmbSystContVoltMode.SelectedIndex = arrayRcvFnc(70)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_CONT_VOLT_MODE) = Integer.Parse(data)
+        CmbSystContVoltMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_CONT_VOLT_MODE)
     End Sub
     Public Sub Syst_Cont_Curr_Mode(data As String)
         '0=VCONT
         '1=ICONT
-        arrayRcvFnc(71) = Integer.Parse(data)
-        CmbSystContCurrMode.SelectedIndex = arrayRcvFnc(71)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_CONT_CURR_MODE) = Integer.Parse(data)
+        CmbSystContCurrMode.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_CONT_CURR_MODE)
 
     End Sub
     Public Sub Res(data As String)
@@ -778,34 +778,34 @@ Partial Public Class frmFunction
         ' Keeps only digits, the point and the minus sign, so trailing unit letters are dropped
         ' before parsing. For example, "12.5" with unit letters stores 12500 and shows 1 decimal.
         data = Regex.Replace(data, "[^0-9\.\-]", "")
-        arrayRcvFnc(72) = Convert.ToInt32(Decimal.Parse(data) * 1000)
+        arrayRcvFnc(frmMain.SendStateNum.RES) = Convert.ToInt32(Decimal.Parse(data) * 1000)
 
         Dim SPData() As String = data.Split("."c)
         If SPData.Length > 1 Then
             intRes_Digit = SPData(1).Length
         End If
-        TxtRes.Text = (CDec(arrayRcvFnc(72)) / 1000).ToString("F" & intRes_Digit.ToString)
+        TxtRes.Text = (CDec(arrayRcvFnc(frmMain.SendStateNum.RES)) / 1000).ToString("F" & intRes_Digit.ToString)
     End Sub
     Public Sub Syst_Ser(data As String)
         'シリーズ接続
         '0=OFF
         '1=ON
-        arrayRcvFnc(73) = Integer.Parse(data)
-        CmbSystSer.SelectedIndex = arrayRcvFnc(73)
+        arrayRcvFnc(frmMain.SendStateNum.SYST_SER) = Integer.Parse(data)
+        CmbSystSer.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.SYST_SER)
     End Sub
     Public Sub Alm_Cont_Cv(data As String)
         'Alm_Cont_Cv
         '0=FORCE
         '1=NOR
-        arrayRcvFnc(74) = Integer.Parse(data)
-        CmbAlmContCv.SelectedIndex = arrayRcvFnc(74)
+        arrayRcvFnc(frmMain.SendStateNum.ALM_CONT_CV) = Integer.Parse(data)
+        CmbAlmContCv.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.ALM_CONT_CV)
     End Sub
     Public Sub Alm_Cont_Cc(data As String)
         'Alm_Cont_Cc
         '0=FORCE
         '1=NOR
-        arrayRcvFnc(75) = Integer.Parse(data)
-        CmbAlmContCc.SelectedIndex = arrayRcvFnc(75)
+        arrayRcvFnc(frmMain.SendStateNum.ALM_CONT_CC) = Integer.Parse(data)
+        CmbAlmContCc.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.ALM_CONT_CC)
 
         If frmMain.strDevice_Info.Contains("TORTENO,HX") Then
             blnFncRcvEnd = True
@@ -818,8 +818,8 @@ Partial Public Class frmFunction
     Public Sub Alm_Cont_Pl(data As String)
         '0=OFF
         '1=ON
-        arrayRcvFnc(76) = Integer.Parse(data)
-        CmbAlmContPl.SelectedIndex = arrayRcvFnc(76)
+        arrayRcvFnc(frmMain.SendStateNum.ALM_CONT_PL) = Integer.Parse(data)
+        CmbAlmContPl.SelectedIndex = arrayRcvFnc(frmMain.SendStateNum.ALM_CONT_PL)
 
         If frmMain.blnFOption_Ena Then
             blnFncRcvEnd = True

@@ -11,7 +11,7 @@ Partial Public Class frmFunction
 
         ' Reset on every load, before the two calls below read it, so a reopened form does not
         ' reuse the last value.
-        CommandType = 0
+        CommandType = CommandTypeMode.StateRcv
         Make_Function_Property() ' 20101101
         ' Runs after Make_Function_Property so the send uses the freshly built settings.
         Function_send()

@@ -12,18 +12,18 @@ Partial Public Class frmFunction
             Select Case frmMain.Function_Num
                 Case frmMain.SendStateNum.FW_VER
                     'FWバージョン
-                    If (CommandType = 0) Then
+                    If (CommandType = CommandTypeMode.StateRcv) Then
                         Check_Device_Property()
                     End If
                     ' With no device (NONE), Check_Device_Property has ended the round.
                     If frmMain.Function_Num <> frmMain.SendStateNum.FUNCTION_END Then frmMain.Function_Num = frmMain.SendStateNum.SYST_SINK
                 Case frmMain.SendStateNum.SYST_SINK
                     'シンクモード
-                    If (CommandType = 0) Then
+                    If (CommandType = CommandTypeMode.StateRcv) Then
                         frmMain.EnqueSend("SYST:SINK?", frmMain.SendStateNum.SYST_SINK)
                     Else
-                        If arrayRcvFnc(1) <> arraySndFnc(1) Then
-                            If arraySndFnc(1) = 0 Then
+                        If arrayRcvFnc(frmMain.SendStateNum.SYST_SINK) <> arraySndFnc(frmMain.SendStateNum.SYST_SINK) Then
+                            If arraySndFnc(frmMain.SendStateNum.SYST_SINK) = 0 Then
                                 frmMain.EnqueSend("SYST:SINK OFF", frmMain.SendStateNum.SYST_SINK)
                             Else
                                 frmMain.EnqueSend("SYST:SINK ON", frmMain.SendStateNum.SYST_SINK)
@@ -36,7 +36,7 @@ Partial Public Class frmFunction
                     If (frmMain.strDevice_Info.Contains("ZX") = True) OrElse (frmMain.strDevice_Info.Contains("TORTENO,HX") = True AndAlso frmMain.blnFOption_Ena = True) Then
                         Send_Command_Select(frmMain.SendStateNum.OUTP_MODE, "OUTP:MODE")
                     Else
-                        arrayRcvFnc(2) = 2
+                        arrayRcvFnc(frmMain.SendStateNum.OUTP_MODE) = 2
                         LblOutpMode.Text = "2＝CV 優先（低速）"
                     End If
                     frmMain.Function_Num = frmMain.SendStateNum.VOLT_SLEW_RIS
@@ -88,11 +88,11 @@ Partial Public Class frmFunction
                     End If
                 Case frmMain.SendStateNum.SYST_FAN
                     '冷却FANの動作
-                    If (CommandType = 0) Then
+                    If (CommandType = CommandTypeMode.StateRcv) Then
                         frmMain.EnqueSend("SYST:FAN?", frmMain.SendStateNum.SYST_FAN)
                     Else
-                        If arrayRcvFnc(14) <> arraySndFnc(14) Then
-                            If arraySndFnc(14) = 0 Then
+                        If arrayRcvFnc(frmMain.SendStateNum.SYST_FAN) <> arraySndFnc(frmMain.SendStateNum.SYST_FAN) Then
+                            If arraySndFnc(frmMain.SendStateNum.SYST_FAN) = 0 Then
                                 frmMain.EnqueSend("SYST:FAN OFF", frmMain.SendStateNum.SYST_FAN)
                             Else
                                 frmMain.EnqueSend("SYST:FAN ON", frmMain.SendStateNum.SYST_FAN)
@@ -122,32 +122,32 @@ Partial Public Class frmFunction
                     frmMain.Function_Num = frmMain.SendStateNum.DEV_ADDR
                 Case frmMain.SendStateNum.DEV_ADDR
                     'GPIB、シリアルアドレス
-                    If (CommandType = 0) Then
+                    If (CommandType = CommandTypeMode.StateRcv) Then
                         ' The address is not read from the device. It comes from
                         ' frmMain.intFunction_Addr. In send mode it is sent every round without
                         ' comparing.
                         LblDevAddr.Text = CStr(frmMain.intFunction_Addr)
-                        arrayRcvFnc(60) = frmMain.intFunction_Addr
+                        arrayRcvFnc(frmMain.SendStateNum.DEV_ADDR) = frmMain.intFunction_Addr
                     Else
-                        frmMain.EnqueSend("ADDR " + arraySndFnc(60).ToString(), frmMain.SendStateNum.DEV_ADDR)
+                        frmMain.EnqueSend("ADDR " + arraySndFnc(frmMain.SendStateNum.DEV_ADDR).ToString(), frmMain.SendStateNum.DEV_ADDR)
                     End If
                     frmMain.Function_Num = frmMain.SendStateNum.SYST_COMM_SER_BAUD
                 Case frmMain.SendStateNum.SYST_COMM_SER_BAUD
                     'シリアルポートボーレート
-                    If (CommandType = 0) Then
+                    If (CommandType = CommandTypeMode.StateRcv) Then
                         ' Baud rate and parity are also sent every round in send mode, whether
                         ' they changed or not.
                         frmMain.EnqueSend("SYST:COMM:SER:BAUD?", frmMain.SendStateNum.SYST_COMM_SER_BAUD)
                     Else
-                        frmMain.EnqueSend("SYST:COMM:SER:BAUD " + arraySndFnc(61).ToString(), frmMain.SendStateNum.SYST_COMM_SER_BAUD)
+                        frmMain.EnqueSend("SYST:COMM:SER:BAUD " + arraySndFnc(frmMain.SendStateNum.SYST_COMM_SER_BAUD).ToString(), frmMain.SendStateNum.SYST_COMM_SER_BAUD)
                     End If
                     frmMain.Function_Num = frmMain.SendStateNum.SYST_COMM_SER_PAR
                 Case frmMain.SendStateNum.SYST_COMM_SER_PAR
                     'シリアルポートパリティ
-                    If (CommandType = 0) Then
+                    If (CommandType = CommandTypeMode.StateRcv) Then
                         frmMain.EnqueSend("SYST:COMM:SER:PAR?", frmMain.SendStateNum.SYST_COMM_SER_PAR)
                     Else
-                        frmMain.EnqueSend("SYST:COMM:SER:PAR " + arraySndFnc(62).ToString(), frmMain.SendStateNum.SYST_COMM_SER_PAR)
+                        frmMain.EnqueSend("SYST:COMM:SER:PAR " + arraySndFnc(frmMain.SendStateNum.SYST_COMM_SER_PAR).ToString(), frmMain.SendStateNum.SYST_COMM_SER_PAR)
                     End If
                     frmMain.Function_Num = frmMain.SendStateNum.SYST_CONT_VOLT_MODE
                 Case frmMain.SendStateNum.SYST_CONT_VOLT_MODE
@@ -212,7 +212,7 @@ Partial Public Class frmFunction
         Call Clear_Font_Style()
 
         '送信した設定値を受信値としてコピーします。
-        If CommandType = 1 Then
+        If CommandType = CommandTypeMode.StateSnd Then
             ' This marks what was just sent as the device's current state, so the next send round
             ' only sends values changed after this one. arrayRcvFnc must be at least as long as
             ' arraySndFnc.
@@ -287,7 +287,7 @@ Partial Public Class frmFunction
             End If
             ' The firmware value is kept in thousandths, so "1.05" is stored as 1050.
             ' Decimal.Parse throws if the text after the comma is not a number.
-            arrayRcvFnc(0) = CInt(Decimal.Parse(LblFwVer.Text) * 1000)
+            arrayRcvFnc(frmMain.SendStateNum.FW_VER) = CInt(Decimal.Parse(LblFwVer.Text) * 1000)
             'ファームバージョンラベルの後に置いておきます。
             LblCmdType.Text = "0＝SCPI 規格準拠"
         End If
@@ -475,7 +475,7 @@ Partial Public Class frmFunction
             intDelayTime_min = 0
             intDelayTime_MAX = 99990
             'Bug No.230
-            If (CInt(CDec(frmMain.strSlewVolt_Max) / 2) = YLOCATION_MARGE) OrElse _
+            If (CInt(CDec(frmMain.strSlewVolt_Max) / 2) = 30) OrElse _
                 (CInt(CDec(frmMain.strSlewVolt_Max) / 2) = 60) Then
                 intRes_MAX = CInt(CDec(frmMain.strRes_Max) * 1000000)
                 Label38.Text() = "mΩ"
@@ -490,7 +490,7 @@ Partial Public Class frmFunction
     ''' integer value, and only when it has changed.
     ''' </summary>
     Private Sub Send_Command_Select(ByVal StateNum As frmMain.SendStateNum, ByVal Command_Name As String)
-        If (CommandType = 0) Then
+        If (CommandType = CommandTypeMode.StateRcv) Then
             frmMain.EnqueSend(Command_Name & "?", StateNum)
         Else
             ' arrayRcvFnc and arraySndFnc are indexed by the enum value, so every SendStateNum
@@ -523,7 +523,7 @@ Partial Public Class frmFunction
                 Exit Sub
             End If
         End If
-        If CommandType = 0 Then
+        If CommandType = CommandTypeMode.StateRcv Then
             frmMain.EnqueSend(Command_Name & "?", StateNum)
         Else
             If arrayRcvFnc(StateNum) <> arraySndFnc(StateNum) Then

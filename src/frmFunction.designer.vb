@@ -754,7 +754,7 @@ Partial Class frmFunction
         Me.TxtRes.MaxLength = 6
         Me.TxtRes.Name = "TxtRes"
         Me.TxtRes.Size = New System.Drawing.Size(136, 23)
-        Me.TxtRes.TabIndex = YLOCATION_MARGE
+        Me.TxtRes.TabIndex = 30
         '
         'CmbAlmContPl
         '

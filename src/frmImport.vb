@@ -740,7 +740,7 @@ Public Class frmImport
     Private Sub copy_data()
         Dim bSkipDataSet As Boolean
         Dim ja_JP As System.Globalization.CultureInfo
-        Dim voltage As Double
+        Dim dblValue As Double
         Dim line_count As Integer
         Dim i As Integer
         Dim data As String = Nothing
@@ -788,7 +788,7 @@ Public Class frmImport
                     Else
                         ' Parsed with ja-JP and NumberStyles.Any, which accepts thousands
                         ' separators, currency symbols and exponents.
-                        If bSkipDataSet = True OrElse Double.TryParse(data, System.Globalization.NumberStyles.Any, ja_JP, voltage) = False Then
+                        If bSkipDataSet = True OrElse Double.TryParse(data, System.Globalization.NumberStyles.Any, ja_JP, dblValue) = False Then
 
                             Throw New InvalidCsvFoundException(start_idx + 1, VoltageCol)
                         End If
@@ -800,7 +800,7 @@ Public Class frmImport
                 If bSkipDataSet = False Then
                     frmControl.intCol = 0
                     frmControl.intRow = line_count
-                    frmControl.CellDataCheck(voltage.ToString)
+                    frmControl.CellDataCheck(dblValue.ToString)
                 End If
 
             End If
@@ -813,9 +813,7 @@ Public Class frmImport
                     If String.IsNullOrEmpty(data) Then
                         bSkipDataSet = True
                     Else
-                        ' The current value is parsed into voltage as well, and is written to
-                        ' column 1.
-                        If bSkipDataSet = True OrElse Double.TryParse(data, System.Globalization.NumberStyles.Any, ja_JP, voltage) = False Then
+                        If bSkipDataSet = True OrElse Double.TryParse(data, System.Globalization.NumberStyles.Any, ja_JP, dblValue) = False Then
                             Throw New InvalidCsvFoundException(start_idx + 1, CurrentCol)
                         End If
 
@@ -825,7 +823,7 @@ Public Class frmImport
                 If bSkipDataSet = False Then
                     frmControl.intCol = 1
                     frmControl.intRow = line_count
-                    frmControl.CellDataCheck(voltage.ToString)
+                    frmControl.CellDataCheck(dblValue.ToString)
                 End If
             End If
 

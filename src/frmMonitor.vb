@@ -43,8 +43,8 @@ Public Class frmMonitor
 
         ' Bit &H400 is output on. Output state and elapsed time are still shown while a program or
         ' sequence runs with output off.
-        If 0 < (psp.lngStatus And &H400) OrElse app = frmMain.AppStateNum.APP_PROGRAM_RUN OrElse frmMain.blnSeqRun Then
-            If 0 = (psp.lngStatus And &H400) Then
+        If 0 < (psp.lngStatus And frmMain.STAT_DDON_STS) OrElse app = frmMain.AppStateNum.APP_PROGRAM_RUN OrElse frmMain.blnSeqRun Then
+            If 0 = (psp.lngStatus And frmMain.STAT_DDON_STS) Then
                 lblOut.ForeColor = Color.DarkGray
                 lblOut.Text = "OUT OFF"
 
@@ -97,101 +97,101 @@ Public Class frmMonitor
         End If
         ' CV or CC is shown only when exactly one of bits 1 and 2 is set. The ElseIf order sets
         ' priority: only the first matching condition is shown.
-        If 0 < (psp.lngStatus And 1) And 0 = (psp.lngStatus And 2) Then
+        If 0 < (psp.lngStatus And frmMain.STAT_CV_STS) And 0 = (psp.lngStatus And frmMain.STAT_CC_STS) Then
             lblMode.ForeColor = Color.Lime
             lblMode.Text = "定電圧(CV)"
-        ElseIf 0 < (psp.lngStatus And 2) And 0 = (psp.lngStatus And 1) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_CC_STS) And 0 = (psp.lngStatus And frmMain.STAT_CV_STS) Then
             lblMode.ForeColor = Color.HotPink
             lblMode.Text = "定電流(CC)"
-        ElseIf 0 < (psp.lngStatus And 8) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_OVP_ALM) Then
             lblMode.ForeColor = Color.Red
             lblMode.Text = "過電圧保護"
             ' Only the tick where the bit first appears stops the program. lngStatusOld is updated
             ' before the message box, so a call made while the box is open does not handle the
             ' same trip again.
-            If 0 = (lngStatusOld And 8) Then
+            If 0 = (lngStatusOld And frmMain.STAT_OVP_ALM) Then
                 lngStatusOld = psp.lngStatus
                 AddLog("過電圧保護", Color.Red)
                 frmMain.ProgramStop()
                 ' The flag is cleared only for the SetOutput(0) call and then restored, so its
                 ' value after the trip is unchanged.
-                Dim tmpbolg As Boolean = frmControl.blnGlobalOutp
+                Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
                 frmMain.SetOutput(0)
-                frmControl.blnGlobalOutp = tmpbolg
+                frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置の過電圧保護が発生しました。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmMain.SetAlmCle()
                 frmControl.ProgramStopButton()
             End If
-        ElseIf 0 < (psp.lngStatus And 16) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_OCP_ALM) Then
             lblMode.ForeColor = Color.Red
             lblMode.Text = "過電流保護"
-            If 0 = (lngStatusOld And 16) Then
+            If 0 = (lngStatusOld And frmMain.STAT_OCP_ALM) Then
                 lngStatusOld = psp.lngStatus
                 AddLog("過電流保護", Color.Red)
                 frmMain.ProgramStop()
-                Dim tmpbolg As Boolean = frmControl.blnGlobalOutp
+                Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
                 frmMain.SetOutput(0)
-                frmControl.blnGlobalOutp = tmpbolg
+                frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置の過電流保護が発生しました。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmMain.SetAlmCle()
                 frmControl.ProgramStopButton()
             End If
-        ElseIf 0 < (psp.lngStatus And 32) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_OHP_ALM) Then
             lblMode.ForeColor = Color.Red
             lblMode.Text = "過温度保護"
-            If 0 = (lngStatusOld And 32) Then
+            If 0 = (lngStatusOld And frmMain.STAT_OHP_ALM) Then
                 lngStatusOld = psp.lngStatus
                 AddLog("過温度保護", Color.Red)
                 frmMain.ProgramStop()
-                Dim tmpbolg As Boolean = frmControl.blnGlobalOutp
+                Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
                 frmMain.SetOutput(0)
-                frmControl.blnGlobalOutp = tmpbolg
+                frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置の過温度保護が発生しました。" & vbCrLf & "ご使用状況の確認(環境,負荷容量)してください。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 frmMain.SetAlmCle()
                 frmControl.ProgramStopButton()
             End If
-        ElseIf 0 < (psp.lngStatus And &H40000) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_FAN_ALM) Then
             ' A fan fault only logs. The program keeps running, unlike the protection trips.
             lblMode.ForeColor = Color.Yellow
             lblMode.Text = "FAN状態異常"
-            If 0 = (lngStatusOld And &H40000) Then
+            If 0 = (lngStatusOld And frmMain.STAT_FAN_ALM) Then
                 AddLog("FAN状態異常", Color.Yellow)
             End If
-        ElseIf 0 < (psp.lngStatus And 4) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_PL_STS) Then
             lblMode.ForeColor = Color.Yellow
             lblMode.Text = "電力制限"
-            If 0 = (lngStatusOld And 4) Then
+            If 0 = (lngStatusOld And frmMain.STAT_PL_STS) Then
                 AddLog("電力制限", Color.Yellow)
             End If
-        ElseIf 0 < (psp.lngStatus And 64) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_ADOV_ALM) Then
             lblMode.ForeColor = Color.Red
             lblMode.Text = "AC/DC OVP"
-            If 0 = (lngStatusOld And 64) Then
+            If 0 = (lngStatusOld And frmMain.STAT_ADOV_ALM) Then
                 lngStatusOld = psp.lngStatus
                 AddLog("AC/DC OVP", Color.Red)
                 frmMain.ProgramStop()
-                Dim tmpbolg As Boolean = frmControl.blnGlobalOutp
+                Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
                 frmMain.SetOutput(0)
-                frmControl.blnGlobalOutp = tmpbolg
+                frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置のAC/DC内部過電圧保護が発生しました。" & vbCrLf & "故障が考えられますので弊社カスタマーサービスまでご連絡下さい。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 frmMain.SetAlmCle()
                 frmControl.ProgramStopButton()
             End If
-        ElseIf 0 < (psp.lngStatus And &H20000) Then
+        ElseIf 0 < (psp.lngStatus And frmMain.STAT_TRIP_LT_STS) Then
             lblMode.ForeColor = Color.Red
             lblMode.Text = "非常停止入力"
-            If 0 = (lngStatusOld And &H20000) Then
+            If 0 = (lngStatusOld And frmMain.STAT_TRIP_LT_STS) Then
                 lngStatusOld = psp.lngStatus
                 AddLog("非常停止入力", Color.Red)
                 frmMain.ProgramStop()
-                Dim tmpbolg As Boolean = frmControl.blnGlobalOutp
+                Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
                 frmMain.SetOutput(0)
-                frmControl.blnGlobalOutp = tmpbolg
+                frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置が非常停止入力を検出しました。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmMain.SetAlmCle()
                 frmControl.ProgramStopButton()

@@ -16,10 +16,10 @@ Public Class frmProgView
 	''' Four tables of 1,048,576 Doubles each (indexes 0 to 1048575), the range Load copies from
 	''' frmControl.
 	''' </summary>
-	Private arrayDGVolt(1048575) As Double
-	Private arrayDGAmp(1048575) As Double
-	Private arrayDGTime(1048575) As Double
-	Private arrayDGMode(1048575) As Double
+	Private arrayDGVolt(frmMain.PRG_ROW_MAX) As Double
+	Private arrayDGAmp(frmMain.PRG_ROW_MAX) As Double
+	Private arrayDGTime(frmMain.PRG_ROW_MAX) As Double
+	Private arrayDGMode(frmMain.PRG_ROW_MAX) As Double
 
 
     Private intProgEnd As Integer
@@ -58,7 +58,7 @@ Public Class frmProgView
 		LblCurr.Parent = Panel2
 
 		' Copies the whole 1,048,576-entry tables, because intProgEnd may be -1 here.
-		For i As Integer = 0 To 1048575
+		For i As Integer = 0 To frmMain.PRG_ROW_MAX
 			Me.arrayDGAmp(i) = frmControl.arrayDGAmp(i)
 			Me.arrayDGVolt(i) = frmControl.arrayDGVolt(i)
 			Me.arrayDGTime(i) = frmControl.arrayDGTime(i)
@@ -206,56 +206,56 @@ Public Class frmProgView
 		' Each row's time is where that row ends. Its value is plotted up to arrayDGTime(row), and
 		' the next row's value starts at the same X, which draws a vertical step. E.g. rows (5 s,
 		' 10 V) and (8 s, 20 V) plot (0,10), (5,10), (5,20), (8,20).
-		For Ratio As Integer = 0 To intProgEnd Step setusu
+		For intRow As Integer = 0 To intProgEnd Step setusu
 			' Mode 2 rows plot as zero on both lines, whatever the table holds.
-			If arrayDGMode(Ratio) = 2.0 Then
-				seriesVolt.Points.AddXY(arrayDGTime(Ratio), 0)
-				seriesCurr.Points.AddXY(arrayDGTime(Ratio), 0)
+			If arrayDGMode(intRow) = 2.0 Then
+				seriesVolt.Points.AddXY(arrayDGTime(intRow), 0)
+				seriesCurr.Points.AddXY(arrayDGTime(intRow), 0)
 			Else
-				seriesVolt.Points.AddXY(arrayDGTime(Ratio), arrayDGVolt(Ratio))
+				seriesVolt.Points.AddXY(arrayDGTime(intRow), arrayDGVolt(intRow))
 
-				seriesCurr.Points.AddXY(arrayDGTime(Ratio), arrayDGAmp(Ratio))
+				seriesCurr.Points.AddXY(arrayDGTime(intRow), arrayDGAmp(intRow))
 			End If
 
-			If Ratio <> intProgEnd AndAlso Ratio + setusu <= intProgEnd Then
+			If intRow <> intProgEnd AndAlso intRow + setusu <= intProgEnd Then
 				If intProgMode = 0 Then         '時間優先なら
 					' When the next row is mode 1, the voltage line gets no step in time priority.
 					' It runs straight from this row's value to the next row's value at that row's
 					' end time. Voltage priority does the same for current below.
-					If arrayDGMode(Ratio + setusu) = 1.0 Then
-						seriesVolt.Points.AddXY(arrayDGTime(Ratio), arrayDGVolt(Ratio))
+					If arrayDGMode(intRow + setusu) = 1.0 Then
+						seriesVolt.Points.AddXY(arrayDGTime(intRow), arrayDGVolt(intRow))
 					End If
-					If Not arrayDGMode(Ratio + setusu) = 2.0 Then
-						seriesCurr.Points.AddXY(arrayDGTime(Ratio), arrayDGAmp(Ratio + setusu))
+					If Not arrayDGMode(intRow + setusu) = 2.0 Then
+						seriesCurr.Points.AddXY(arrayDGTime(intRow), arrayDGAmp(intRow + setusu))
 					End If
 				Else                 '電圧優先なら
-					If arrayDGMode(Ratio + setusu) = 1.0 Then
-						seriesCurr.Points.AddXY(arrayDGTime(Ratio), arrayDGAmp(Ratio))
+					If arrayDGMode(intRow + setusu) = 1.0 Then
+						seriesCurr.Points.AddXY(arrayDGTime(intRow), arrayDGAmp(intRow))
 					End If
-					If Not arrayDGMode(Ratio + setusu) = 2.0 Then
-						seriesVolt.Points.AddXY(arrayDGTime(Ratio), arrayDGVolt(Ratio + setusu))
+					If Not arrayDGMode(intRow + setusu) = 2.0 Then
+						seriesVolt.Points.AddXY(arrayDGTime(intRow), arrayDGVolt(intRow + setusu))
 					End If
 				End If
 
-				If arrayDGMode(Ratio + setusu) <> 1 Then
-					If arrayDGMode(Ratio + setusu) = 2 Then
-						seriesVolt.Points.AddXY(arrayDGTime(Ratio), 0)
-						seriesCurr.Points.AddXY(arrayDGTime(Ratio), 0)
+				If arrayDGMode(intRow + setusu) <> 1 Then
+					If arrayDGMode(intRow + setusu) = 2 Then
+						seriesVolt.Points.AddXY(arrayDGTime(intRow), 0)
+						seriesCurr.Points.AddXY(arrayDGTime(intRow), 0)
 					Else
-						seriesVolt.Points.AddXY(arrayDGTime(Ratio), arrayDGVolt(Ratio + setusu))
-						seriesCurr.Points.AddXY(arrayDGTime(Ratio), arrayDGAmp(Ratio + setusu))
+						seriesVolt.Points.AddXY(arrayDGTime(intRow), arrayDGVolt(intRow + setusu))
+						seriesCurr.Points.AddXY(arrayDGTime(intRow), arrayDGAmp(intRow + setusu))
 					End If
 				End If
 			Else
 				If intProgMode = 0 Then         '時間優先なら
-					seriesCurr.Points.AddXY(arrayDGTime(Ratio), arrayDGAmp(Ratio))
-					If Not arrayDGMode(Ratio) = 1 Then
-						seriesVolt.Points.AddXY(arrayDGTime(Ratio), arrayDGVolt(Ratio))
+					seriesCurr.Points.AddXY(arrayDGTime(intRow), arrayDGAmp(intRow))
+					If Not arrayDGMode(intRow) = 1 Then
+						seriesVolt.Points.AddXY(arrayDGTime(intRow), arrayDGVolt(intRow))
 					End If
 				Else                 '電圧優先なら
-					seriesVolt.Points.AddXY(arrayDGTime(Ratio), arrayDGVolt(Ratio))
-					If Not arrayDGMode(Ratio) = 1 Then
-						seriesCurr.Points.AddXY(arrayDGTime(Ratio), arrayDGAmp(Ratio))
+					seriesVolt.Points.AddXY(arrayDGTime(intRow), arrayDGVolt(intRow))
+					If Not arrayDGMode(intRow) = 1 Then
+						seriesCurr.Points.AddXY(arrayDGTime(intRow), arrayDGAmp(intRow))
 					End If
 				End If
 			End If
@@ -304,7 +304,7 @@ Public Class frmProgView
 		' E.g. peak 35.2 gives "35.20", 2 digits, so 100. Peak 120.5 gives 1000, peak 5 or 0 gives
 		' 10, and peak 10.0 already gives 100.
 		strVolt = Format(maxvolt, "0.00")        'maxVOLT　を3桁にする
-		i = strVolt.ToString.Length - 3          'ケタ数調べ
+		i = strVolt.Length - 3          'ケタ数調べ
 		If i = 0 Then
 			strVolt = "10"                      'インクリメントしたときに0が連続してしまう
 		Else
@@ -317,7 +317,7 @@ Public Class frmProgView
         txtMaxVolt.Text = Format(dblMaxVolt, strFormat)
 		Call Change_VoltScl()
 		strCurr = Format(maxcurr, "0.00")   'MAXURRを3桁にする
-		i = strCurr.ToString.Length - 3
+		i = strCurr.Length - 3
 		If i = 0 Then
 			strCurr = "10"
 		Else
@@ -335,7 +335,7 @@ Public Class frmProgView
     Private Sub txtSecDiv_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtsecDiv.KeyPress
         Dim numeric As Short = Asc(eventArgs.KeyChar)
 
-        If CBool(eventArgs.KeyChar < "0"c Or eventArgs.KeyChar > "9"c) And eventArgs.KeyChar <> vbBack And eventArgs.KeyChar <> "." And eventArgs.KeyChar <> "-" Then
+        If (eventArgs.KeyChar < "0"c Or eventArgs.KeyChar > "9"c) And eventArgs.KeyChar <> vbBack And eventArgs.KeyChar <> "." And eventArgs.KeyChar <> "-" Then
             eventArgs.Handled = True
         End If
 
@@ -343,7 +343,7 @@ Public Class frmProgView
         ' commits the value here.
         If numeric = &HDS Then   '値確定
             Dim pointCnt As Integer = CountChar(Me.txtsecDiv.Text, "."c)                            '半角ドットをカウントする
-            If pointCnt <= 1 And CBool(Me.txtsecDiv.Text <> "") And CBool(Me.txtsecDiv.Text <> ".") And IsNumeric(Me.txtsecDiv.Text) AndAlso CDbl(Me.txtsecDiv.Text) >= 0 Then
+            If pointCnt <= 1 And (Me.txtsecDiv.Text <> "") And (Me.txtsecDiv.Text <> ".") And IsNumeric(Me.txtsecDiv.Text) AndAlso CDbl(Me.txtsecDiv.Text) >= 0 Then
                 Dim dblRevSecDiv As Double
 
                 If Me.txtsecDiv.Text = "0" Then
@@ -385,7 +385,7 @@ Public Class frmProgView
         Dim numeric As Short = Asc(eventArgs.KeyChar)
 
         '数字キーとバックスペースキー以外は無効。
-        If CBool(eventArgs.KeyChar < "0"c Or _
+        If (eventArgs.KeyChar < "0"c Or _
         eventArgs.KeyChar > "9"c) And _
         eventArgs.KeyChar <> vbBack And _
         eventArgs.KeyChar <> "." Then
@@ -398,7 +398,7 @@ Public Class frmProgView
             ' ShortcutsEnabled is off in the designer, and the filter above passes only digits,
             ' dot and backspace. With at most one dot, and text that is neither empty nor ".",
             ' CDbl gets a plain decimal.
-            If pointCnt <= 1 And CBool(Me.txtMaxVolt.Text <> "") And CBool(Me.txtMaxVolt.Text <> ".") Then
+            If pointCnt <= 1 And (Me.txtMaxVolt.Text <> "") And (Me.txtMaxVolt.Text <> ".") Then
                 ' Values above 9999 clamp to 9999 and zero becomes 0.1, so the axis maximum is
                 ' never 0.
                 If 9999 >= CDbl(Me.txtMaxVolt.Text) Then
@@ -428,7 +428,7 @@ Public Class frmProgView
         Dim numeric As Short = Asc(eventArgs.KeyChar)
 
         '数字キーとバックスペースキー以外は無効。
-        If CBool(eventArgs.KeyChar < "0"c Or _
+        If (eventArgs.KeyChar < "0"c Or _
         eventArgs.KeyChar > "9"c) And _
         eventArgs.KeyChar <> vbBack And _
         eventArgs.KeyChar <> "." Then
@@ -438,7 +438,7 @@ Public Class frmProgView
         'ENTERキー入力時
         If numeric = &HDS Then   '値確定
             Dim pointCnt As Integer = CountChar(Me.txtMaxCurr.Text, "."c)                            '半角ドットをカウントする
-            If pointCnt <= 1 And CBool(Me.txtMaxCurr.Text <> "") And CBool(Me.txtMaxCurr.Text <> ".") Then
+            If pointCnt <= 1 And (Me.txtMaxCurr.Text <> "") And (Me.txtMaxCurr.Text <> ".") Then
                 If 9999 >= CDbl(Me.txtMaxCurr.Text) Then
                     If CDbl(Me.txtMaxCurr.Text) = 0 Then
                         Me.txtMaxCurr.Text = 0.1
@@ -587,7 +587,7 @@ Public Class frmProgView
 		Call Show_VoltWav()
         My.Settings.Item("ProgShowWav") = 0
 	End Sub
-	Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
+	Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         Call Show_CurrWav()
         My.Settings.Item("ProgShowWav") = 1
     End Sub
@@ -688,7 +688,7 @@ Public Class frmProgView
 		ChartProgView.Size = New Size(ChartProgView.Size.Width + 37, ChartProgView.Size.Height)
 		ChartProgView.Location = New System.Drawing.Point(Panel2.Size.Width + 3, 0)
 	End Sub
-    Private Sub Chart1_GetToolTipText(ByVal sender As Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ToolTipEventArgs) Handles ChartProgView.GetToolTipText
+    Private Sub ChartProgView_GetToolTipText(ByVal sender As Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ToolTipEventArgs) Handles ChartProgView.GetToolTipText
         If e.HitTestResult.ChartElementType = System.Windows.Forms.DataVisualization.Charting.ChartElementType.DataPoint Then
             Dim idx As Integer = e.HitTestResult.PointIndex
             Dim dp As System.Windows.Forms.DataVisualization.Charting.DataPoint = e.HitTestResult.Series.Points(idx)

@@ -335,10 +335,10 @@ Public Class frmRealTimeViewer
             e.Handled = True '押されたキーが 0～9でない場合は true
         End If
         If k = 13 Then
-            Dim intBuff As Integer = CountChar(txtMaxVolt.Text, ".")
+            Dim pointCnt As Integer = CountChar(txtMaxVolt.Text, ".")
             ' IsNumeric keeps CDbl from failing on pasted text, which the key filter does not see.
             ' The new maximum must exceed dblMinVolt and is capped at 2000.
-            If intBuff <= 1 AndAlso txtMaxVolt.Text <> "" AndAlso txtMaxVolt.Text <> "." AndAlso IsNumeric(txtMaxVolt.Text) AndAlso CDbl(txtMaxVolt.Text) > dblMinVolt Then
+            If pointCnt <= 1 AndAlso txtMaxVolt.Text <> "" AndAlso txtMaxVolt.Text <> "." AndAlso IsNumeric(txtMaxVolt.Text) AndAlso CDbl(txtMaxVolt.Text) > dblMinVolt Then
                 If 2000 >= CDbl(txtMaxVolt.Text) Then
                     dblMaxVolt = CDbl(txtMaxVolt.Text)
                     txtMaxVolt.Text = Format(dblMaxVolt, strFormat)
@@ -372,11 +372,11 @@ Public Class frmRealTimeViewer
         End If
 
         If k = 13 Then
-            Dim intBuff As Integer = CountChar(txtMinVolt.Text, ".")
+            Dim pointCnt As Integer = CountChar(txtMinVolt.Text, ".")
             ' The new minimum must stay below dblMaxVolt and is floored at -100. Together with the
             ' maximum rules this keeps min < max, so the intervals in Change_VoltScl stay
             ' positive.
-            If intBuff <= 1 AndAlso txtMinVolt.Text <> "" AndAlso txtMinVolt.Text <> "." AndAlso IsNumeric(txtMinVolt.Text) AndAlso CDbl(txtMinVolt.Text) < dblMaxVolt Then
+            If pointCnt <= 1 AndAlso txtMinVolt.Text <> "" AndAlso txtMinVolt.Text <> "." AndAlso IsNumeric(txtMinVolt.Text) AndAlso CDbl(txtMinVolt.Text) < dblMaxVolt Then
                 If -100 <= CDbl(txtMinVolt.Text) Then
                     dblMinVolt = CDbl(txtMinVolt.Text)
                     txtMinVolt.Text = Format(dblMinVolt, strFormat)
@@ -402,9 +402,9 @@ Public Class frmRealTimeViewer
             e.Handled = True '押されたキーが 0～9でない場合は true
         End If
         If k = 13 Then
-            Dim intBuff As Integer = CountChar(txtMaxAmp.Text, ".")
+            Dim pointCnt As Integer = CountChar(txtMaxAmp.Text, ".")
             ' Same rules as the voltage maximum: above dblMinCurr, capped at 2000.
-            If intBuff <= 1 AndAlso txtMaxAmp.Text <> "" AndAlso txtMaxAmp.Text <> "." AndAlso IsNumeric(txtMaxAmp.Text) AndAlso CDbl(txtMaxAmp.Text) > dblMinCurr Then
+            If pointCnt <= 1 AndAlso txtMaxAmp.Text <> "" AndAlso txtMaxAmp.Text <> "." AndAlso IsNumeric(txtMaxAmp.Text) AndAlso CDbl(txtMaxAmp.Text) > dblMinCurr Then
                 If 2000 >= CDbl(txtMaxAmp.Text) Then
                     dblMaxCurr = CDbl(txtMaxAmp.Text)
                     txtMaxAmp.Text = Format(dblMaxCurr, strFormat)
@@ -431,9 +431,9 @@ Public Class frmRealTimeViewer
         End If
 
         If k = 13 Then
-            Dim intBuff As Integer = CountChar(txtMinAmp.Text, ".")
+            Dim pointCnt As Integer = CountChar(txtMinAmp.Text, ".")
             ' Same rules as the voltage minimum: below dblMaxCurr, floored at -100.
-            If intBuff <= 1 AndAlso txtMinAmp.Text <> "" AndAlso txtMinAmp.Text <> "." AndAlso IsNumeric(txtMinAmp.Text) AndAlso CDbl(txtMinAmp.Text) < dblMaxCurr Then
+            If pointCnt <= 1 AndAlso txtMinAmp.Text <> "" AndAlso txtMinAmp.Text <> "." AndAlso IsNumeric(txtMinAmp.Text) AndAlso CDbl(txtMinAmp.Text) < dblMaxCurr Then
                 If -100 <= CDbl(txtMinAmp.Text) Then
                     dblMinCurr = CDbl(txtMinAmp.Text)
                     txtMinAmp.Text = Format(dblMinCurr, strFormat)
@@ -535,7 +535,7 @@ Public Class frmRealTimeViewer
     End Sub
 
     '計測値表示
-    Private Sub Chart1_GetToolTipText(sender As Object, e As System.Windows.Forms.DataVisualization.Charting.ToolTipEventArgs) Handles ChartRealtime.GetToolTipText
+    Private Sub ChartRealtime_GetToolTipText(sender As Object, e As System.Windows.Forms.DataVisualization.Charting.ToolTipEventArgs) Handles ChartRealtime.GetToolTipText
 
         Try
             If e.HitTestResult.ChartElementType = ChartElementType.DataPoint Then
@@ -553,7 +553,7 @@ Public Class frmRealTimeViewer
         ' The stored value matches the Select Case in frmRealView_Shown.
         My.Settings.Item("RealShowWav") = 0
     End Sub
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         Show_CurrWav()
         My.Settings.Item("RealShowWav") = 1
     End Sub

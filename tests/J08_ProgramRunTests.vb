@@ -57,7 +57,7 @@ Partial Public Class AppTests
                        g.CurrentCell = g(3, 0)
                        ctl.ToolStripMenuItem2.PerformClick()
                        Click(Find(Of Button)(ctl, "btnPrgStart"))
-                       WaitFor(Function() Find(Of Label)(App.Forms.frmMonitor, "lblOut").Text = "OUT ON", 10, "sweep started")
+                       WaitFor(Function() Find(Of Label)(App.Forms.frmMonitor, "lblMode").Text = "定電流(CC)", 10, "sweep started")
                        Click(Find(Of Button)(ctl, "btnPrgStop"))
                        App.Main.SetFreeCmd("CURR:SLEW:RIS?")
                        WaitFor(Function() App.Forms.frmFreeCmd.txtRcv.Text = "0.05", 10, "current slew")

@@ -95,7 +95,7 @@ Public Class frmMonitor
             frmMain.tspnElapsedTime = System.TimeSpan.Zero
 
         End If
-        ' CV or CC is shown only when exactly one of bits 1 and 2 is set. The ElseIf order sets
+        ' CV or CC is shown only when exactly one of the CV and CC bits is set. The ElseIf order sets
         ' priority: only the first matching condition is shown.
         If 0 < (psp.lngStatus And frmMain.STAT_CV_STS) And 0 = (psp.lngStatus And frmMain.STAT_CC_STS) Then
             lblMode.ForeColor = Color.Lime
@@ -113,11 +113,11 @@ Public Class frmMonitor
                 lngStatusOld = psp.lngStatus
                 AddLog("過電圧保護", Color.Red)
                 frmMain.ProgramStop()
-                ' The flag is cleared only for the SetOutput(0) call and then restored, so its
+                ' The flag is cleared only for the SetOutput(OUT_OFF) call and then restored, so its
                 ' value after the trip is unchanged.
                 Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
-                frmMain.SetOutput(0)
+                frmMain.SetOutput(frmMain.OUT_OFF)
                 frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置の過電圧保護が発生しました。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmMain.SetAlmCle()
@@ -132,7 +132,7 @@ Public Class frmMonitor
                 frmMain.ProgramStop()
                 Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
-                frmMain.SetOutput(0)
+                frmMain.SetOutput(frmMain.OUT_OFF)
                 frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置の過電流保護が発生しました。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmMain.SetAlmCle()
@@ -147,7 +147,7 @@ Public Class frmMonitor
                 frmMain.ProgramStop()
                 Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
-                frmMain.SetOutput(0)
+                frmMain.SetOutput(frmMain.OUT_OFF)
                 frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置の過温度保護が発生しました。" & vbCrLf & "ご使用状況の確認(環境,負荷容量)してください。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 frmMain.SetAlmCle()
@@ -175,7 +175,7 @@ Public Class frmMonitor
                 frmMain.ProgramStop()
                 Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
-                frmMain.SetOutput(0)
+                frmMain.SetOutput(frmMain.OUT_OFF)
                 frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置のAC/DC内部過電圧保護が発生しました。" & vbCrLf & "故障が考えられますので弊社カスタマーサービスまでご連絡下さい。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 frmMain.SetAlmCle()
@@ -190,7 +190,7 @@ Public Class frmMonitor
                 frmMain.ProgramStop()
                 Dim blnOutpSaved As Boolean = frmControl.blnGlobalOutp
                 frmControl.blnGlobalOutp = False
-                frmMain.SetOutput(0)
+                frmMain.SetOutput(frmMain.OUT_OFF)
                 frmControl.blnGlobalOutp = blnOutpSaved
                 MessageBox.Show("電源装置が非常停止入力を検出しました。", Me.GetType.Assembly.GetName.Name, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 frmMain.SetAlmCle()

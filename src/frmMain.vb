@@ -1119,11 +1119,13 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Handles one reply line on the UI thread, by the tag of the command it answers, then ends
-    ''' DataSend's wait so the next command can go.
+    ''' DataSend's wait so the next command can go. A reply to a query sent with pacing off ends
+    ''' no wait, since none was begun for it.
     ''' </summary>
     Private Sub DataAnalyze(ByVal str As String)
         Dim ssn As SendStateNum
-        If Not qRcvState.TryDequeue(ssn) Then
+        Dim blnPaced As Boolean = Not qRcvState.TryDequeue(ssn)
+        If blnPaced Then
             ssn = ssnStat
         End If
         Try
@@ -1224,6 +1226,9 @@ Partial Public Class frmMain
             End Select
         Catch ex As Exception
         End Try
+        If Not blnPaced Then
+            Exit Sub
+        End If
         ' A reply has come, so no reply is awaited any more.
         tmManage.lngTmo = 0
         receiveDone.Set()

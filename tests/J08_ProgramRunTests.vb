@@ -58,8 +58,15 @@ Partial Public Class AppTests
                        ctl.ToolStripMenuItem2.PerformClick()
                        Click(Find(Of Button)(ctl, "btnPrgStart"))
                        WaitFor(Function() Find(Of Label)(App.Forms.frmMonitor, "lblMode").Text = "定電流(CC)", 10, "sweep started")
+                       ' The unit holds its replies while the run stops, so the replies to queries
+                       ' sent with pacing off come only after pacing is on again.
+                       Device.Signal("STOP")
+                       Dim sw As Stopwatch = Stopwatch.StartNew
+                       WaitFor(Function() sw.ElapsedMilliseconds > 200, 1, "queries sent with pacing off")
                        Click(Find(Of Button)(ctl, "btnPrgStop"))
+                       WaitFor(Function() sw.ElapsedMilliseconds > 500, 1, "pacing on again")
                        App.Main.SetFreeCmd("CURR:SLEW:RIS?")
+                       Device.Signal("CONT")
                        WaitFor(Function() App.Forms.frmFreeCmd.txtRcv.Text = "0.05", 10, "current slew")
                    Finally
                        ctl.ProgramEditNew()

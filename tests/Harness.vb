@@ -49,10 +49,18 @@ Public Module Ui
         Do
             If qWork.TryTake(work, 10) Then
                 work()
-            Else
+            ElseIf Not qWork.IsCompleted Then
                 Application.DoEvents()
             End If
-        Loop
+        Loop Until qWork.IsCompleted
+    End Sub
+
+    ''' <summary>
+    ''' Ends the UI thread's loop, so that no window code runs while the runner exits.
+    ''' </summary>
+    Public Sub Shutdown()
+        qWork.CompleteAdding()
+        If thUi IsNot Nothing Then thUi.Join(TimeSpan.FromSeconds(10))
     End Sub
 
     Private Sub tmrMsgBox_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrMsgBox.Tick
@@ -215,6 +223,7 @@ Public Class AppSession
         Ui.Run(Sub()
                    If App.Main.Visible Then App.Main.Close()
                End Sub)
+        Ui.Shutdown()
         Device.Stop()
     End Sub
 End Class

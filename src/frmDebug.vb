@@ -7,7 +7,7 @@ Public Class frmDebug
     ''' Called by frmMain.Timer_Tick about every 0.5 s.
     ''' </summary>
     Public Sub RenewalTextBox()
-        txtTimerTick.Text = frmMain.TP06()
+        txtTimerTick.Text = frmMain.TimerTickTime()
     End Sub
 
 End Class

@@ -431,7 +431,7 @@ Partial Public Class frmMain
 
 #End Region
 
-    Delegate Sub FreeCmdDelegate(ByVal str As String) '★FreeCmd
+    Delegate Sub FreeCmdDelegate(ByVal str As String)
     Private Delegate Sub DataAnalyzeDelegate(ByVal str As String)
 
 #Region " Tool Strip Status Label1 Change (電圧・電流・OVP・OCPの表示を変更する)"
@@ -613,8 +613,8 @@ Partial Public Class frmMain
                 cpConfig.intComRate = 9600
         End Select
         ' A missing log folder falls back to the user's Documents folder.
-        If System.IO.Directory.Exists(cpConfig.strFilePath) = False Then '★指定されたFilePathの確認
-            cpConfig.strFilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) '★My Document Pathを取得
+        If System.IO.Directory.Exists(cpConfig.strFilePath) = False Then '指定されたFilePathの確認
+            cpConfig.strFilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) 'My Document Pathを取得
         End If
 
         '---通信フレームワークの構築---
@@ -1331,14 +1331,14 @@ Partial Public Class frmMain
                             If mfLogData.lngCount = 0 Then
                                 ' lngCount 0 means ControlManager has just started a log, so the
                                 ' file gets a header.
-                                blnHeaderEna = True '★ストップ後のスタートでCSVファイルに表題を書き込むスイッチを追加
+                                blnHeaderEna = True 'ストップ後のスタートでCSVファイルに表題を書き込むスイッチを追加
                             End If
                             ' Each file holds MEAS_COUNT_MAX (65000) rows. Sample 65001 opens the
                             ' next index with count 1 and a new header.
                             If mfLogData.lngCount < MEAS_COUNT_MAX Then
                                 mfLogData.lngCount += 1
                             Else
-                                blnHeaderEna = True '★ファイル書き込み満杯後のリスタート時CSVファイルに表題を書き込むスイッチを追加
+                                blnHeaderEna = True 'ファイル書き込み満杯後のリスタート時CSVファイルに表題を書き込むスイッチを追加
                                 mfLogData.lngCount = 1
                                 ' The index runs 1 to 9999. After 9999 it wraps to 1 with a new
                                 ' start time, so the new names differ from the earlier files.
@@ -1721,7 +1721,7 @@ Partial Public Class frmMain
                 sr.Close()
             End If
         End Try
-        frmControl.TextBoxDataCheck() '★追加：プログラムファイル読み込み後の値反映
+        frmControl.TextBoxDataCheck() 'プログラムファイル読み込み後の値反映
         frmControl.blnCheckCell = True
         EndControlUpdate(frmControl.DataGridView1)
         If frmProgView.Visible = True Then
@@ -1917,11 +1917,11 @@ Partial Public Class frmMain
             End If
 
 
-            frmControl.cmbAddr.Enabled = True '★TP6修正
-            ToolStripStatusLabel1_change() '★電圧、電流、OVP、OCPの値と単位表示を更新
-            tsmFwverUpdata.Enabled = False '★FW UpData Disable
+            frmControl.cmbAddr.Enabled = True
+            ToolStripStatusLabel1_change() '電圧、電流、OVP、OCPの値と単位表示を更新
+            tsmFwverUpdata.Enabled = False 'FW UpData Disable
             ' The monitor's per-unit labels follow intPara.
-            frmMonitor.Para_Dev_Set(psp.intPara) '★データの枝番を変更
+            frmMonitor.Para_Dev_Set(psp.intPara) 'データの枝番を変更
             Exit Sub
             End If
         End If
@@ -1950,7 +1950,7 @@ Partial Public Class frmMain
             MessageBox.Show("本ソフトウェアはZXシリーズ専用です。" & vbCrLf & "現在接続中の電源装置ではご使用になれません。", Me.[GetType]().[Assembly].GetName().Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
             ToolStripStatusLabel1.Text = "(未接続)"
 
-            frmControl.cmbAddr.Enabled = True '★TP6呼び出し元
+            frmControl.cmbAddr.Enabled = True
             Exit Sub
         End If
         'LAシリーズの設定に統合
@@ -2017,9 +2017,9 @@ Partial Public Class frmMain
             psp.dblCurrSlew_min = 10 ^ dblMlt
         End If
 
-        frmControl.cmbAddr.Enabled = True '★TP6修正
-        ToolStripStatusLabel1_change() '★電圧、電流、OVP、OCPの値と単位表示を更新
-        tsmFwverUpdata.Enabled = False '★FW UpData Disable
+        frmControl.cmbAddr.Enabled = True
+        ToolStripStatusLabel1_change() '電圧、電流、OVP、OCPの値と単位表示を更新
+        tsmFwverUpdata.Enabled = False 'FW UpData Disable
     End Sub
 #End Region
 
@@ -2114,7 +2114,7 @@ Line_800:
                                 respReconnect.Set()
                                 Me.BeginInvoke(New frmControlcmbAddrDelegate(AddressOf cmbAddr_Access))
 
-                                blnAckOff = False '★★ TP: 復帰後ackoffが残っていてはまずい
+                                blnAckOff = False '復帰後ackoffが残っていてはまずい
 
                                 Exit Sub
                             Else
@@ -2189,12 +2189,12 @@ Line_800:
         blnControl_Ena = True
         seStopEvent.blnStopEvent_Ena = False
         mfLogData.blnMeasFileEna = False
-        frmControl.cmbAddr_Enab_True() '★TP6
+        frmControl.cmbAddr_Enab_True()
         FWUpdata_Enabled_True()
     End Sub
 #End Region
 
-    Private Delegate Sub frmControlcmbAddrDelegate() '★Reconnectでのデリゲートに，frmControlへのアクセス手続きを追加
+    Private Delegate Sub frmControlcmbAddrDelegate() 'Reconnectでのデリゲートに，frmControlへのアクセス手続きを追加
 
 #Region " Initial Sequence "
 
@@ -2502,7 +2502,6 @@ Line_800:
                     seStopEvent.blnElapsedTime_Ena = False
                     seStopEvent.blnStopEvent_Ena = False
 
-                    'TP1を押してプログラムがスタートした
                     '状態遷移（CV、CC値声遷移）
                     If intAppStat = AppStateNum.APP_PROGRAM_RUN Then
                         intAppStat = AppStateNum.APP_PROGRAM_STOP
@@ -2518,11 +2517,11 @@ Line_800:
 
                     '制御のCBを有効にする
                     frmControl.Control_Enable_True()
-                    '制御のCBの状態を変更'TP16
+                    '制御のCBの状態を変更
                     frmControl.Get_PrgStop()
 
                     frmMonitor.AddLog("最大実行時間", Drawing.Color.Black)
-                    mfLogData.blnMeasFileEna = False 'TP5
+                    mfLogData.blnMeasFileEna = False
                 End If
                 ' Each limit's own enable is set again after its check; only blnStopEvent_Ena
                 ' disarms the set.
@@ -2553,7 +2552,7 @@ Line_800:
                     blnControl_Ena = False
 
                     frmMonitor.AddLog("電圧上限", Drawing.Color.Black)
-                    mfLogData.blnMeasFileEna = False 'TP5
+                    mfLogData.blnMeasFileEna = False
                 End If
                 seStopEvent.blnVoltUpper_Ena = True
             End If
@@ -2589,7 +2588,7 @@ Line_800:
                         frmControl.Get_PrgStop()
 
                         frmMonitor.AddLog("電圧下限", Drawing.Color.Black)
-                        mfLogData.blnMeasFileEna = False 'TP5
+                        mfLogData.blnMeasFileEna = False
                     End If
                 End If
                 seStopEvent.blnVoltLower_Ena = True
@@ -2617,7 +2616,7 @@ Line_800:
                     frmControl.Get_PrgStop()
 
                     frmMonitor.AddLog("電流上限", Drawing.Color.Black)
-                    mfLogData.blnMeasFileEna = False 'TP5
+                    mfLogData.blnMeasFileEna = False
                 End If
                 seStopEvent.blnCurrUpper_Ena = True
             End If
@@ -3074,7 +3073,7 @@ Line_800:
                 pspPS(intDevAddr).intOutputOld = OUT_ON
                 ' The rising edge turns logging on. Outside program control it also starts the
                 ' elapsed-time clock and arms the stop limits.
-                mfLogData.blnMeasFileEna = True 'TP5-6
+                mfLogData.blnMeasFileEna = True
                 If blnControl_Ena = False Then
                     seStopEvent.swElapsedTime.Reset()
                     seStopEvent.swElapsedTime.Start()
@@ -3112,7 +3111,7 @@ Line_800:
                     seStopEvent.blnVoltLower_Act = False
                     frmControl.Get_OutOff()
                     frmControl.Get_PrgStop()
-                    mfLogData.blnMeasFileEna = False 'TP5-6
+                    mfLogData.blnMeasFileEna = False
                 End If
             End If
         End If
@@ -3164,7 +3163,7 @@ Line_800:
                 seStopEvent.swElapsedTime.Stop()
                 seStopEvent.blnStopEvent_Ena = False
                 seStopEvent.blnVoltLower_Act = False
-                mfLogData.blnMeasFileEna = False 'TP5-6
+                mfLogData.blnMeasFileEna = False
                 If blnControl_Ena = True Then
                     blnControl_Ena = False
                 End If
@@ -3180,7 +3179,7 @@ Line_800:
             tmManage.lngDebug += 1
         End If
 
-        ' Duration of this tick, read back by TP06.
+        ' Duration of this tick, read back by TimerTickTime.
         sbMainTimer.Clear()
         sbMainTimer.Append(swMainTimer.ElapsedMilliseconds.ToString)
     End Sub
@@ -3232,7 +3231,7 @@ Line_800:
                             pmPrgManage.pcProgramCtrl = ProgramCtrlNum.CTRL_NONE
                             intAppStat = AppStateNum.APP_PROGRAM_STOP
                             ProgramRunToStop()
-                            EnqueSend("SYST:COMM:SER:PACE ACK", SendStateNum.ACK_ON) '★新規追加
+                            EnqueSend("SYST:COMM:SER:PACE ACK", SendStateNum.ACK_ON)
                         Else
                             pmPrgManage.pcProgramCtrl = ProgramCtrlNum.CTRL_NONE
                         End If
@@ -3251,7 +3250,7 @@ Line_800:
                             pmPrgManage.pcProgramCtrl = ProgramCtrlNum.CTRL_NONE
                             intAppStat = AppStateNum.APP_PROGRAM_STOP
                             ProgramRunToStop()
-                            EnqueSend("SYST:COMM:SER:PACE ACK", SendStateNum.ACK_ON) '★新規追加
+                            EnqueSend("SYST:COMM:SER:PACE ACK", SendStateNum.ACK_ON)
                         End If
 
                         ' The CTRL_START left set by the APP_PROGRAM_STOP branch is taken here on
@@ -3274,7 +3273,7 @@ Line_800:
                             pmPrgManage.pcProgramCtrl = ProgramCtrlNum.CTRL_NONE
                             intAppStat = AppStateNum.APP_PROGRAM_STOP
                             ProgramPauseToStop()
-                            EnqueSend("SYST:COMM:SER:PACE ACK", SendStateNum.ACK_ON) '★新規追加
+                            EnqueSend("SYST:COMM:SER:PACE ACK", SendStateNum.ACK_ON)
                         End If
                 End Select
                 '状態がInitのときは読み込みしない
@@ -3306,14 +3305,14 @@ Line_800:
 
                             Case SendStateNum.REQ_MEAS_STAT
                                 EnqueSend("STAT:MEAS:COND?", SendStateNum.REQ_MEAS_STAT)
-                                If blnSeqMode = True Then '★
+                                If blnSeqMode = True Then
                                     ssnMeas = SendStateNum.REQ_SEQ_STAT
                                 Else
                                     ssnMeas = SendStateNum.REQ_MEAS_POW
                                 End If
                                 Exit Select
 
-                            Case SendStateNum.REQ_SEQ_STAT '★
+                            Case SendStateNum.REQ_SEQ_STAT
                                 EnqueSend("SEQ:STAT?", SendStateNum.REQ_SEQ_STAT)
                                 ssnMeas = SendStateNum.REQ_MEAS_VOLT
 
@@ -3396,7 +3395,7 @@ Line_800:
 
 #Region " Temp Program "
 
-    Public Sub TP01() 'TP1
+    Public Sub SetTempProgram()
 
         pspPS(intDevAddr).blnSlew_Ena = False
 
@@ -3432,7 +3431,7 @@ Line_800:
         pmPrgManage.lngLap = 0
     End Sub
 
-    Public Sub TP05() '★ログの書き込みを切り替える
+    Public Sub ToggleMeasFile() 'ログの書き込みを切り替える
         If mfLogData.blnMeasFileEna = False Then
             mfLogData.blnMeasFileEna = True
         Else
@@ -3440,7 +3439,7 @@ Line_800:
         End If
     End Sub
 
-    Public Function TP06() As String
+    Public Function TimerTickTime() As String
         Return sbMainTimer.ToString
     End Function
 #End Region
@@ -3556,7 +3555,7 @@ Line_800:
         frmControl.txtPrgLoop.Enabled = True
         frmControl.DataGridView1.ReadOnly = False
         frmControl.cmbPrgMode.Enabled = True
-        frmControl.cmbAddr.Enabled = True '★TP6根元
+        frmControl.cmbAddr.Enabled = True
         tsmiNew.Enabled = True
         tsmiOpen.Enabled = True
         tsmiSave.Enabled = True
@@ -3571,7 +3570,7 @@ Line_800:
         frmControl.txtPrgLoop.Enabled = False
         frmControl.DataGridView1.ReadOnly = True
         frmControl.cmbPrgMode.Enabled = False
-        frmControl.cmbAddr.Enabled = False '★TP6根元
+        frmControl.cmbAddr.Enabled = False
         tsmiNew.Enabled = False
         tsmiOpen.Enabled = False
         tsmiSave.Enabled = False
@@ -3857,7 +3856,7 @@ Line_800:
             .RestoreDirectory = True
 
             If ofd.ShowDialog() = DialogResult.OK Then
-                Dim impObj As New frmImport '★開く時だけインスタンス生成
+                Dim impObj As New frmImport '開く時だけインスタンス生成
 
                 impObj.FilePath = ofd.FileName
                 impObj.ShowDialog(Me)

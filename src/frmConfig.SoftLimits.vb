@@ -405,7 +405,6 @@ Partial Public Class frmConfig
         End If
     End Sub
 
-    '2014.04.21 add-------
     '測定周期
     Private Sub txtSampSec_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles txtSampSec.KeyDown
         Try
@@ -435,5 +434,4 @@ Partial Public Class frmConfig
             txtSampSec.Text = ""
         End Try
     End Sub
-    '---------------------
 End Class

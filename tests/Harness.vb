@@ -118,7 +118,14 @@ Public Module Ui
     ''' </summary>
     Public Sub Enter(ByVal box As Control, ByVal text As String)
         box.Text = text
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+        Press(box, Keys.Enter)
+    End Sub
+
+    ''' <summary>
+    ''' Presses keys on a control, as its KeyDown handlers see them.
+    ''' </summary>
+    Public Sub Press(ByVal ctl As Control, ByVal keyData As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {New KeyEventArgs(keyData)})
     End Sub
 
     ''' <summary>

@@ -58,7 +58,7 @@ Partial Public Class AppTests
                    ' A value copied from another program, with no line break after it, is pasted.
                    Clipboard.SetText("7.5")
                    g.CurrentCell = g(0, 2)
-                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New KeyEventArgs(Keys.Control Or Keys.V)})
+                   Press(g, Keys.Control Or Keys.V)
                    Assert.Equal("7.50", ctl.DataGridCol0(2))
                    ctl.ProgramEditNew()
                End Sub)
